@@ -1,0 +1,156 @@
+Partial Class frmRebuild
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.butRebuildMap = New System.Windows.Forms.Button
+        Me.ofdFolder = New System.Windows.Forms.FolderBrowserDialog
+        Me.ofdOpen = New System.Windows.Forms.OpenFileDialog
+        Me.butSelectMapRebuild = New System.Windows.Forms.Button
+        Me.txtMapPath = New System.Windows.Forms.TextBox
+        Me.lstAddedMeta = New System.Windows.Forms.ListBox
+        Me.butAddMeta = New System.Windows.Forms.Button
+        Me.butRemoveMeta = New System.Windows.Forms.Button
+        Me.butSelectBatchDir = New System.Windows.Forms.Button
+        Me.txtBatchPath = New System.Windows.Forms.TextBox
+        Me.lblStatus = New System.Windows.Forms.ProgressBar
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.ofdSave = New System.Windows.Forms.SaveFileDialog
+        Me.SuspendLayout()
+        '
+        'butRebuildMap
+        '
+        Me.butRebuildMap.Location = New System.Drawing.Point(328, 208)
+        Me.butRebuildMap.Name = "butRebuildMap"
+        Me.butRebuildMap.Size = New System.Drawing.Size(96, 23)
+        Me.butRebuildMap.TabIndex = 0
+        Me.butRebuildMap.Text = "Rebuild Map"
+        '
+        'butSelectMapRebuild
+        '
+        Me.butSelectMapRebuild.Location = New System.Drawing.Point(8, 8)
+        Me.butSelectMapRebuild.Name = "butSelectMapRebuild"
+        Me.butSelectMapRebuild.Size = New System.Drawing.Size(96, 23)
+        Me.butSelectMapRebuild.TabIndex = 1
+        Me.butSelectMapRebuild.Text = "Select Map"
+        '
+        'txtMapPath
+        '
+        Me.txtMapPath.Location = New System.Drawing.Point(112, 8)
+        Me.txtMapPath.Name = "txtMapPath"
+        Me.txtMapPath.Size = New System.Drawing.Size(312, 20)
+        Me.txtMapPath.TabIndex = 2
+        Me.txtMapPath.Text = ""
+        '
+        'lstAddedMeta
+        '
+        Me.lstAddedMeta.Location = New System.Drawing.Point(8, 80)
+        Me.lstAddedMeta.Name = "lstAddedMeta"
+        Me.lstAddedMeta.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended
+        Me.lstAddedMeta.Size = New System.Drawing.Size(416, 95)
+        Me.lstAddedMeta.TabIndex = 3
+        '
+        'butAddMeta
+        '
+        Me.butAddMeta.Location = New System.Drawing.Point(8, 184)
+        Me.butAddMeta.Name = "butAddMeta"
+        Me.butAddMeta.Size = New System.Drawing.Size(80, 23)
+        Me.butAddMeta.TabIndex = 4
+        Me.butAddMeta.Text = "Add Meta"
+        '
+        'butRemoveMeta
+        '
+        Me.butRemoveMeta.Location = New System.Drawing.Point(104, 184)
+        Me.butRemoveMeta.Name = "butRemoveMeta"
+        Me.butRemoveMeta.Size = New System.Drawing.Size(88, 23)
+        Me.butRemoveMeta.TabIndex = 5
+        Me.butRemoveMeta.Text = "Remove Meta"
+        '
+        'butSelectBatchDir
+        '
+        Me.butSelectBatchDir.Location = New System.Drawing.Point(8, 40)
+        Me.butSelectBatchDir.Name = "butSelectBatchDir"
+        Me.butSelectBatchDir.Size = New System.Drawing.Size(96, 23)
+        Me.butSelectBatchDir.TabIndex = 6
+        Me.butSelectBatchDir.Text = "Select Batch Dir"
+        '
+        'txtBatchPath
+        '
+        Me.txtBatchPath.Location = New System.Drawing.Point(112, 40)
+        Me.txtBatchPath.Name = "txtBatchPath"
+        Me.txtBatchPath.Size = New System.Drawing.Size(312, 20)
+        Me.txtBatchPath.TabIndex = 7
+        Me.txtBatchPath.Text = ""
+        '
+        'lblStatus
+        '
+        Me.lblStatus.Location = New System.Drawing.Point(48, 216)
+        Me.lblStatus.Name = "lblStatus"
+        Me.lblStatus.Size = New System.Drawing.Size(264, 16)
+        Me.lblStatus.TabIndex = 8
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(8, 216)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(40, 16)
+        Me.Label1.TabIndex = 9
+        Me.Label1.Text = "Status"
+        '
+        'frmRebuild
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.ClientSize = New System.Drawing.Size(432, 242)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.lblStatus)
+        Me.Controls.Add(Me.txtBatchPath)
+        Me.Controls.Add(Me.butSelectBatchDir)
+        Me.Controls.Add(Me.butRemoveMeta)
+        Me.Controls.Add(Me.butAddMeta)
+        Me.Controls.Add(Me.lstAddedMeta)
+        Me.Controls.Add(Me.txtMapPath)
+        Me.Controls.Add(Me.butSelectMapRebuild)
+        Me.Controls.Add(Me.butRebuildMap)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        Me.Name = "frmRebuild"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Rebuild Map"
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents ofdFolder As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents butRebuildMap As System.Windows.Forms.Button
+    Friend WithEvents ofdOpen As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents butSelectMapRebuild As System.Windows.Forms.Button
+    Friend WithEvents txtMapPath As System.Windows.Forms.TextBox
+    Friend WithEvents butAddMeta As System.Windows.Forms.Button
+    Friend WithEvents butRemoveMeta As System.Windows.Forms.Button
+    Friend WithEvents lstAddedMeta As System.Windows.Forms.ListBox
+    Friend WithEvents butSelectBatchDir As System.Windows.Forms.Button
+    Friend WithEvents txtBatchPath As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblStatus As System.Windows.Forms.ProgressBar
+    Friend WithEvents ofdSave As System.Windows.Forms.SaveFileDialog
+
+End Class
