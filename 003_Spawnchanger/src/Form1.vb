@@ -184,7 +184,7 @@ out:
 
         ' Input must be an even number of hex digits, and each pair becomes one character.
         For loseindex = 1 To Len(sData) Step 2
-            sChar = Chr$(CInt("&H" & Mid$(sData, loseindex, 2)))
+            sChar = Chr(CInt("&H" & Mid$(sData, loseindex, 2)))
             sRes = sRes & sChar
         Next
         sHexDecode = sRes

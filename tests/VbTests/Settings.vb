@@ -1,0 +1,2 @@
+' The forms share one display and the modal dialogs one answerer: tests run one at a time.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
