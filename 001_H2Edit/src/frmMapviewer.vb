@@ -1,0 +1,4 @@
+Public Class frmMapviewer
+    Inherits System.Windows.Forms.Form
+
+End Class
