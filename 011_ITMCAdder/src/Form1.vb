@@ -130,11 +130,9 @@ Public Class Form1
         h.BaseStream.Seek(pos + updownint + 80, System.IO.SeekOrigin.Begin)
         h.Write(hf)
 
-        h.BaseStream.Seek(pos + updownint + 87, System.IO.SeekOrigin.Begin)
-        ' BinaryWriter.Write(String) puts a one-byte length prefix (4) ahead of the characters, so
-        ' seeking to 87 makes the four tag characters land at 88..91, where Combo1_TextChanged
-        ' reads them. Byte 87 is left holding that prefix.
-        h.Write(StrReverse(t1))
+        h.BaseStream.Seek(pos + updownint + 88, System.IO.SeekOrigin.Begin)
+        ' The four tag characters land at 88..91, where Combo1_TextChanged reads them.
+        h.Write(StrReverse(t1).ToCharArray())
 
         h.BaseStream.Seek(pos + updownint + 92, System.IO.SeekOrigin.Begin)
         h.Write(tagzz)
@@ -578,7 +576,7 @@ ender:
         h4.BaseStream.Seek(TagOffset(position) + 288 + 4, System.IO.SeekOrigin.Begin)
         pos = h4.ReadInt32 - secmagic
         Me.Combo1.Items.Clear()
-        For i = 0 To tag
+        For i = 0 To tag - 1
             Me.Combo1.Items.Add(i)
         Next
         h4.BaseStream.Close()
@@ -844,8 +842,8 @@ ender:
             ' offset of entry 0, and each entry is 144 bytes.
             pos = h.ReadInt32 - secmagic
             Me.Combo1.Items.Clear()
-            ' Indices are listed from 0 through the count, inclusive.
-            For i = 0 To tag
+            ' Indices are listed from 0 through the count - 1.
+            For i = 0 To tag - 1
                 Me.Combo1.Items.Add(i)
             Next
             h.BaseStream.Close()
