@@ -358,8 +358,8 @@ Public Class Halo2Map
             Dim ScanMapReader As IO.BinaryReader
             Dim BeginMetaOffset As Integer = CInt(tag(TagIndex).metaOffset)
             Dim LengthOfMeta As Long = tag(TagIndex).metaSize
-            ' The loop takes metaSize / 4 + 1 steps of 4. Example: size 8 gives steps at 0, 4
-            ' and 8, which end at 12, equal to the maximum.
+            ' The loop takes metaSize / 4 steps of 4. Example: size 8 gives steps at 0 and 4,
+            ' which end at 8, under the maximum.
             ProgressBar1.Maximum = CInt(LengthOfMeta) + 4
             ProgressBar1.Minimum = 0
             ProgressBar1.Value = 0
@@ -372,9 +372,9 @@ Public Class Halo2Map
             ReDim ScannedDependancys(100000)
             ScanMapReader = New IO.BinaryReader(New IO.FileStream(mapSelection, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite))
 
-            For i = 0 To CInt(LengthOfMeta) Step 4
+            For i = 0 To CInt(LengthOfMeta) - 4 Step 4
                 ScanMapReader.BaseStream.Position = BeginMetaOffset + i
-                TagClassToTestIfHalo2 = StrReverse(New String(ScanMapReader.ReadChars(4)))
+                TagClassToTestIfHalo2 = StrReverse(Chr(ScanMapReader.ReadByte) & Chr(ScanMapReader.ReadByte) & Chr(ScanMapReader.ReadByte) & Chr(ScanMapReader.ReadByte))
                 ' A word that reads as a class present in the tag index counts as a reference,
                 ' and the next word is taken as the referenced tag ID.
                 If IsClass(TagClassToTestIfHalo2) Then
@@ -416,7 +416,7 @@ Public Class Halo2Map
             Dim ArrayPosition = 0
             ScanMapReader = New IO.BinaryReader(New IO.FileStream(mapSelection, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite))
 
-            For i = 0 To CInt(LengthOfMeta) Step 4
+            For i = 0 To CInt(LengthOfMeta) - 4 Step 4
                 ScanMapReader.BaseStream.Position = BeginMetaOffset + i
                 ReflexiveAddressScan = ScanMapReader.ReadInt32
                 ' A word counts as a reflexive when its value minus mapMagic points inside
@@ -467,7 +467,7 @@ Public Class Halo2Map
             ScanMapReader = New IO.BinaryReader(New IO.FileStream(mapSelection, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite))
 
             ScanMapReader.BaseStream.Position = BeginMetaOffset
-            For i As Integer = 0 To CInt(LengthOfMeta) Step 4
+            For i As Integer = 0 To CInt(LengthOfMeta) - 4 Step 4
                 ProgressBar1.Value = ProgressBar1.Value + 4
                 ' A word that matched a class is followed by its tag ID; that ID is skipped so
                 ' it is not also reported as a lone ID.
@@ -477,7 +477,7 @@ Public Class Halo2Map
                     ScanMapReader.BaseStream.Position = BeginMetaOffset + i
                     LoneIdScan = ScanMapReader.ReadInt32
                     ScanMapReader.BaseStream.Position = BeginMetaOffset + i
-                    LoneTagClass = StrReverse(New String(ScanMapReader.ReadChars(4)))
+                    LoneTagClass = StrReverse(Chr(ScanMapReader.ReadByte) & Chr(ScanMapReader.ReadByte) & Chr(ScanMapReader.ReadByte) & Chr(ScanMapReader.ReadByte))
                     If Not IsClass(LoneTagClass) Then
                         If IsIDPresent(LoneIdScan) Then
                             ' LocateID returns a boxed index. It is only called after
