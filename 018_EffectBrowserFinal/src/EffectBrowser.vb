@@ -20,6 +20,7 @@ Public Class EffectBrowser
     ''' </summary>
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Form2.Show()
+        Form2.PictureBox10.Hide()
         Form2.PictureBox1.Show()
         Form2.PictureBox2.Hide()
         Form2.PictureBox3.Hide()
@@ -50,6 +51,7 @@ Public Class EffectBrowser
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         Form2.Show()
+        Form2.PictureBox10.Hide()
         Form2.PictureBox2.Show()
         Form2.PictureBox3.Hide()
         Form2.PictureBox4.Hide()
@@ -63,6 +65,7 @@ Public Class EffectBrowser
 
     Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
         Form2.Show()
+        Form2.PictureBox10.Hide()
         Form2.PictureBox3.Show()
         Form2.PictureBox4.Hide()
         Form2.PictureBox5.Hide()
@@ -76,6 +79,7 @@ Public Class EffectBrowser
 
     Private Sub LinkLabel4_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked
         Form2.Show()
+        Form2.PictureBox10.Hide()
         Form2.PictureBox4.Show()
         Form2.PictureBox5.Hide()
         Form2.PictureBox7.Hide()
@@ -89,6 +93,7 @@ Public Class EffectBrowser
 
     Private Sub LinkLabel5_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel5.LinkClicked
         Form2.Show()
+        Form2.PictureBox10.Hide()
         Form2.PictureBox5.Show()
         Form2.PictureBox7.Hide()
         Form2.PictureBox8.Hide()
@@ -103,6 +108,7 @@ Public Class EffectBrowser
 
     Private Sub LinkLabel6_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel6.LinkClicked
         Form2.Show()
+        Form2.PictureBox10.Hide()
         Form2.PictureBox7.Hide()
         Form2.PictureBox8.Hide()
         Form2.PictureBox9.Hide()
@@ -116,7 +122,8 @@ Public Class EffectBrowser
 
     Private Sub LinkLabel7_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel7.LinkClicked
         Form2.Show()
-        Form2.PictureBox3.Show()
+        Form2.PictureBox10.Show()
+        Form2.PictureBox3.Hide()
         Form2.PictureBox5.Hide()
         Form2.PictureBox7.Hide()
         Form2.PictureBox8.Hide()
@@ -130,6 +137,7 @@ Public Class EffectBrowser
 
     Private Sub LinkLabel8_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel8.LinkClicked
         Form2.Show()
+        Form2.PictureBox10.Hide()
         Form2.PictureBox7.Show()
         Form2.PictureBox3.Hide()
         Form2.PictureBox5.Hide()
@@ -144,6 +152,7 @@ Public Class EffectBrowser
 
     Private Sub LinkLabel9_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel9.LinkClicked
         Form2.Show()
+        Form2.PictureBox10.Hide()
         Form2.PictureBox8.Show()
         Form2.PictureBox9.Hide()
         Form2.PictureBox6.Hide()
@@ -157,6 +166,7 @@ Public Class EffectBrowser
 
     Private Sub LinkLabel10_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel10.LinkClicked
         Form2.Show()
+        Form2.PictureBox10.Hide()
         Form2.PictureBox9.Show()
         Form2.PictureBox6.Hide()
         Form2.PictureBox4.Hide()

@@ -9,7 +9,7 @@ Public Class Weapons
 
     ''' <summary>
     ''' LinkLabel1 to LinkLabel14 each show the PictureBox with the same number on Weapon_Pics and
-    ''' hide the other thirteen. Every click goes to the same Weapon_Pics, so whatever the last
+    ''' hide the other fourteen. Every click goes to the same Weapon_Pics, so whatever the last
     ''' click left visible is still there. Hiding every other box, not only the one shown before, is
     ''' what keeps exactly one preview on screen.
     ''' </summary>
@@ -18,7 +18,7 @@ Public Class Weapons
         ' The window is shown on every click, even when it is already open, so no handler depends
         ' on it having been shown before.
         Weapon_Pics.Show()
-        ' Each of PictureBox1 to PictureBox14 gets its own Show or Hide call. A box added to
+        ' Each of PictureBox1 to PictureBox15 gets its own Show or Hide call. A box added to
         ' Weapon_Pics needs a Hide line in every one of these handlers, or it stays visible once
         ' any link has shown it.
         Weapon_Pics.PictureBox1.Show()
@@ -35,6 +35,7 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
+        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -55,6 +56,7 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
+        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -75,6 +77,7 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
+        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -95,6 +98,7 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
+        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -115,6 +119,7 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
+        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -135,6 +140,7 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
+        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -155,6 +161,7 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
+        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -175,6 +182,7 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
+        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -195,6 +203,7 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
+        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -215,6 +224,7 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
+        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -235,6 +245,7 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
+        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -255,6 +266,7 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Show()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
+        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -275,6 +287,7 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Show()
         Weapon_Pics.PictureBox14.Hide()
+        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -295,6 +308,7 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Show()
+        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -395,9 +409,10 @@ Public Class Weapons
         Weapon_Pics.PictureBox9.Hide()
         Weapon_Pics.PictureBox10.Hide()
         Weapon_Pics.PictureBox11.Hide()
-        Weapon_Pics.PictureBox12.Show()
+        Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
+        Weapon_Pics.PictureBox15.Show()
 
     End Sub
 
