@@ -1,0 +1,3 @@
+Public Class ExplosionLarge
+
+End Class

@@ -1,0 +1,3 @@
+Public Class Flare_Pics
+
+End Class

@@ -1,0 +1,3 @@
+Public Class PRT_Pics_Energy
+
+End Class

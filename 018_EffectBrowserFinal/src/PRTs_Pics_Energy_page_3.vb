@@ -1,0 +1,3 @@
+Public Class PRTs_Pics_Energy_page_3
+
+End Class

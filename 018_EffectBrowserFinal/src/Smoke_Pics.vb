@@ -1,0 +1,3 @@
+Public Class Smoke_Pics
+
+End Class

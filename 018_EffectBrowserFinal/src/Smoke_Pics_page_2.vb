@@ -1,0 +1,3 @@
+Public Class Smoke_Pics_page_2
+
+End Class

@@ -1,0 +1,3 @@
+Public Class Solid_Pics
+
+End Class

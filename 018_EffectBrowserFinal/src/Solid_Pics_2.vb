@@ -1,0 +1,3 @@
+Public Class Solid_Pics_2
+
+End Class

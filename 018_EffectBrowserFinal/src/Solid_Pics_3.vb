@@ -1,0 +1,3 @@
+Public Class Solid_Pics_3
+
+End Class

@@ -1,0 +1,3 @@
+Public Class Solid_Pics_4
+
+End Class

@@ -1,0 +1,3 @@
+Public Class Spark_Pics
+
+End Class

@@ -1,0 +1,3 @@
+Public Class Vehical_Pics
+
+End Class

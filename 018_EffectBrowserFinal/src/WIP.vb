@@ -1,0 +1,3 @@
+Public Class WIP
+
+End Class

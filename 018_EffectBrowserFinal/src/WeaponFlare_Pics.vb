@@ -1,0 +1,3 @@
+Public Class WeaponFlare_Pics
+
+End Class

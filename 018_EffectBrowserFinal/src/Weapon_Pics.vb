@@ -1,0 +1,3 @@
+Public Class Weapon_Pics
+
+End Class

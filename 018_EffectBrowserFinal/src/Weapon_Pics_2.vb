@@ -1,0 +1,3 @@
+Public Class Weapon_Pics_2
+
+End Class
