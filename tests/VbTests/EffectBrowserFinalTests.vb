@@ -29,8 +29,9 @@ Public Class EffectBrowserFinalTests
         Next
     End Sub
 
+    ' The forms are default instances: closing them makes the next test get fresh ones.
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+        For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Assembly Is GetType(EffectBrowserFinal.Form1).Assembly).ToList()
             f.Close()
         Next
     End Sub
