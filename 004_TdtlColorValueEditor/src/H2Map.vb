@@ -42,9 +42,9 @@ Public Class H2Map
 
             BinRead.BaseStream.Position = 408
             achar = " "
-            Do While achar <> ""
+            Do While achar <> ChrW(0)
                 achar = BinRead.ReadChar
-                If achar <> "" Then
+                If achar <> ChrW(0) Then
                     mapName = mapName & achar
                 End If
             Loop
@@ -88,7 +88,7 @@ Public Class H2Map
             BinRead.BaseStream.Position = fileTableOffset
             For i = 1 To objectCount
                 achar = " "
-                Do While achar <> ""
+                Do While achar <> ChrW(0)
                     achar = BinRead.ReadChar
                     H2Tag(i).TagPath = H2Tag(i).TagPath & achar
                 Loop
@@ -187,7 +187,7 @@ Public Class H2Map
             ' chars.
             For i = 0 To metaSize - 4 Step 4
                 BinRead.BaseStream.Position = metaAddress + i
-                achar = New String((BinRead.ReadChars(4)))
+                achar = System.Text.Encoding.ASCII.GetString(BinRead.ReadBytes(4))
                 achar = StrReverse(achar)
                 at4bytes = BinRead.ReadInt32
                 For ii = 0 To objectCount

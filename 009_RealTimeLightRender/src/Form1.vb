@@ -16,6 +16,7 @@ Public Class Form1
             HaloMap.MapLocation = ""
             ListBox1.Items.Clear()
             HaloMap.mapName = ""
+            HaloMap.MapLoaded = False
 
         End If
         If SelviFen.ShowDialog = Windows.Forms.DialogResult.OK Then
