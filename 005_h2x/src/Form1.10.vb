@@ -17,33 +17,33 @@ Partial Public Class Form1
         Dim lenoff As Long
         ' Finds the slot whose Location is 72. If none matches, PackCount keeps its earlier value.
         For i = 0 To 8
-            If my.Location(i) = 72 Then
+            If ref.Location(i) = 72 Then
                 bitm.PackCount = i
                 Exit For
             End If
         Next
-        ReDim bitm.RawOffset(my.PacketCount(bitm.PackCount) - 1)
-        ReDim bitm.RawSize(my.PacketCount(bitm.PackCount) - 1)
-        ReDim bitm.ExternalMap(my.PacketCount(bitm.PackCount) - 1)
-        ReDim bitm.SubMapCount(my.PacketCount(bitm.PackCount) - 1)
-        ReDim bitm.Width(my.PacketCount(bitm.PackCount) - 1)
-        ReDim bitm.Height(my.PacketCount(bitm.PackCount) - 1)
-        ReDim bitm.Depth(my.PacketCount(bitm.PackCount) - 1)
-        ReDim bitm.Type(my.PacketCount(bitm.PackCount) - 1)
-        ReDim bitm.Format(my.PacketCount(bitm.PackCount) - 1)
-        ReDim bitm.Flags(my.PacketCount(bitm.PackCount) - 1)
-        ReDim bitm.RegPointX(my.PacketCount(bitm.PackCount) - 1)
-        ReDim bitm.RegPointY(my.PacketCount(bitm.PackCount) - 1)
-        ReDim bitm.MipMapCount(my.PacketCount(bitm.PackCount) - 1)
-        ReDim bitm.PixelOffset(my.PacketCount(bitm.PackCount) - 1)
+        ReDim bitm.RawOffset(ref.PacketCount(bitm.PackCount) - 1)
+        ReDim bitm.RawSize(ref.PacketCount(bitm.PackCount) - 1)
+        ReDim bitm.ExternalMap(ref.PacketCount(bitm.PackCount) - 1)
+        ReDim bitm.SubMapCount(ref.PacketCount(bitm.PackCount) - 1)
+        ReDim bitm.Width(ref.PacketCount(bitm.PackCount) - 1)
+        ReDim bitm.Height(ref.PacketCount(bitm.PackCount) - 1)
+        ReDim bitm.Depth(ref.PacketCount(bitm.PackCount) - 1)
+        ReDim bitm.Type(ref.PacketCount(bitm.PackCount) - 1)
+        ReDim bitm.Format(ref.PacketCount(bitm.PackCount) - 1)
+        ReDim bitm.Flags(ref.PacketCount(bitm.PackCount) - 1)
+        ReDim bitm.RegPointX(ref.PacketCount(bitm.PackCount) - 1)
+        ReDim bitm.RegPointY(ref.PacketCount(bitm.PackCount) - 1)
+        ReDim bitm.MipMapCount(ref.PacketCount(bitm.PackCount) - 1)
+        ReDim bitm.PixelOffset(ref.PacketCount(bitm.PackCount) - 1)
         Dim rawsize As Object = 0
         Dim RealSize As Object = 0
         Dim TotalSize As Object = 0
         Dim ID As Object = 0
-        For i = 0 To my.PacketCount(bitm.PackCount) - 1
+        For i = 0 To ref.PacketCount(bitm.PackCount) - 1
             ' Each texture entry is 116 bytes and its fields start 4 bytes in, e.g. entry 2 starts
             ' at 232 + 4 past the table base.
-            binread.BaseStream.Seek(offset + my.TranslationMinusOffset(bitm.PackCount) + 116 * i + 4, 0)
+            binread.BaseStream.Seek(offset + ref.TranslationMinusOffset(bitm.PackCount) + 116 * i + 4, 0)
             bitm.Width(i) = binread.ReadInt16 'Bitm.Width
             bitm.Height(i) = binread.ReadInt16 'Bitm.Height
             bitm.Depth(i) = binread.ReadInt16 'Bitm.Depth
@@ -64,7 +64,7 @@ Partial Public Class Form1
             For ii = 0 To 5
                 ' The six Int32 offsets sit 28 bytes into the entry and the six sizes at 52, so
                 ' submap ii has its offset and its size 24 bytes apart.
-                binread.BaseStream.Seek(offset + my.TranslationMinusOffset(bitm.PackCount) + 116 * i + 28 + ii * 4, 0)
+                binread.BaseStream.Seek(offset + ref.TranslationMinusOffset(bitm.PackCount) + 116 * i + 28 + ii * 4, 0)
                 lenoff = binread.ReadInt32
                 ' An offset of -1 ends the submap list, and its index becomes the submap count.
                 ' The table has room for at most 6 submaps.
@@ -102,7 +102,7 @@ Partial Public Class Form1
                 bitm.RawOffset(i)(ii) = lenoff
 
 
-                binread.BaseStream.Seek(offset + my.TranslationMinusOffset(bitm.PackCount) + 116 * i + 52 + ii * 4, 0)
+                binread.BaseStream.Seek(offset + ref.TranslationMinusOffset(bitm.PackCount) + 116 * i + 52 + ii * 4, 0)
 
                 bitm.RawSize(i)(ii) = binread.ReadInt32
             Next
@@ -112,7 +112,7 @@ Partial Public Class Form1
         binread.Close()
         fstr.Close()
 
-        For i = 0 To my.PacketCount(bitm.PackCount) - 1
+        For i = 0 To ref.PacketCount(bitm.PackCount) - 1
 
             ' Submaps are walked from last to first. Each size after the first is the previous
             ' masked offset minus its own, e.g. offsets 5000 and 3000 give 2000. The first submap
@@ -126,8 +126,8 @@ Partial Public Class Form1
             Next
         Next
         'NOTE: Raw size includes first submap; bitm.rawsize(0) if not the size.
-        ReDim bitm.RawData(my.PacketCount(bitm.PackCount) - 1)
-        For i = 0 To my.PacketCount(bitm.PackCount) - 1
+        ReDim bitm.RawData(ref.PacketCount(bitm.PackCount) - 1)
+        For i = 0 To ref.PacketCount(bitm.PackCount) - 1
             ReDim bitm.RawData(i)(bitm.SubMapCount(i) - 1)
             For ii = 0 To bitm.SubMapCount(i) - 1
                 If bitm.ExternalMap(i)(ii) = 0 Then

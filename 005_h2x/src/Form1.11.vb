@@ -40,35 +40,35 @@ Partial Public Class Form1
         Dim i, j, k As Object
         ' These three loops must keep the same order and count so one index addresses a matching
         ' position, texture coordinate and normal.
-        For i = 0 To ModelData.VerticeCount(ModelData.modnum) - 1
+        For i = 0 To h2x.ModelData.VerticeCount(h2x.ModelData.modnum) - 1
             ' Str always uses a period for decimals and puts a leading space before positive
             ' numbers, which Trim removes.
-            sw.WriteLine("v " + Trim(Str(ModelData.xyz.X(ModelData.modnum)(i))) + " " + Trim(Str(ModelData.xyz.Y(ModelData.modnum)(i))) + " " + Trim(Str(ModelData.xyz.Z(ModelData.modnum)(i))))
+            sw.WriteLine("v " + Trim(Str(h2x.ModelData.xyz.X(h2x.ModelData.modnum)(i))) + " " + Trim(Str(h2x.ModelData.xyz.Y(h2x.ModelData.modnum)(i))) + " " + Trim(Str(h2x.ModelData.xyz.Z(h2x.ModelData.modnum)(i))))
         Next
-        For i = 0 To ModelData.VerticeCount(ModelData.modnum) - 1
-            sw.WriteLine("vt " + Trim(Str(ModelData.xyz.U(ModelData.modnum)(i))) + " " + Trim(Str(ModelData.xyz.V(ModelData.modnum)(i))))
+        For i = 0 To h2x.ModelData.VerticeCount(h2x.ModelData.modnum) - 1
+            sw.WriteLine("vt " + Trim(Str(h2x.ModelData.xyz.U(h2x.ModelData.modnum)(i))) + " " + Trim(Str(h2x.ModelData.xyz.V(h2x.ModelData.modnum)(i))))
         Next
-        For i = 0 To ModelData.VerticeCount(ModelData.modnum) - 1
-            sw.WriteLine("vn " + Trim(Str(ModelData.xyz.nX(ModelData.modnum)(i))) + " " + Trim(Str(ModelData.xyz.nY(ModelData.modnum)(i))) + " " + Trim(Str(ModelData.xyz.nZ(ModelData.modnum)(i))))
+        For i = 0 To h2x.ModelData.VerticeCount(h2x.ModelData.modnum) - 1
+            sw.WriteLine("vn " + Trim(Str(h2x.ModelData.xyz.nX(h2x.ModelData.modnum)(i))) + " " + Trim(Str(h2x.ModelData.xyz.nY(h2x.ModelData.modnum)(i))) + " " + Trim(Str(h2x.ModelData.xyz.nZ(h2x.ModelData.modnum)(i))))
         Next
-        For i = 0 To ModelData.InfoBlockCount(ModelData.modnum) - 1
+        For i = 0 To h2x.ModelData.InfoBlockCount(h2x.ModelData.modnum) - 1
             sw.WriteLine("g case.1." & Trim(Str(i)))
             sw.WriteLine("s case.1." & Trim(Str(i)))
             ' Each run of three indices forms one triangle.
-            For j = 0 To ModelData.FixedIndices(ModelData.modnum)(i).Length / 3 - 1
+            For j = 0 To h2x.ModelData.FixedIndices(h2x.ModelData.modnum)(i).Length / 3 - 1
                 Dim faceLine
                 ' OBJ indices are 1-based, so stored index 0 becomes 1. The same number is used
                 ' for v, vt and vn, which relies on the three lists above having equal count and
                 ' order.
-                faceLine = "f " & Trim(Str(ModelData.FixedIndices(ModelData.modnum)(i)(j * 3) + 1)) & "/"
-                faceLine = faceLine + Trim(Str(ModelData.FixedIndices(ModelData.modnum)(i)(j * 3) + 1)) + "/"
-                faceLine = faceLine + Trim(Str(ModelData.FixedIndices(ModelData.modnum)(i)(j * 3) + 1))
-                faceLine = faceLine + " " + Trim(Str(ModelData.FixedIndices(ModelData.modnum)(i)(j * 3 + 1) + 1)) + "/"
-                faceLine = faceLine + Trim(Str(ModelData.FixedIndices(ModelData.modnum)(i)(j * 3 + 1) + 1)) + "/"
-                faceLine = faceLine + Trim(Str(ModelData.FixedIndices(ModelData.modnum)(i)(j * 3 + 1) + 1))
-                faceLine = faceLine + " " + Trim(Str(ModelData.FixedIndices(ModelData.modnum)(i)(j * 3 + 2) + 1)) + "/"
-                faceLine = faceLine + Trim(Str(ModelData.FixedIndices(ModelData.modnum)(i)(j * 3 + 2) + 1)) + "/"
-                faceLine = faceLine + Trim(Str(ModelData.FixedIndices(ModelData.modnum)(i)(j * 3 + 2) + 1))
+                faceLine = "f " & Trim(Str(h2x.ModelData.FixedIndices(h2x.ModelData.modnum)(i)(j * 3) + 1)) & "/"
+                faceLine = faceLine + Trim(Str(h2x.ModelData.FixedIndices(h2x.ModelData.modnum)(i)(j * 3) + 1)) + "/"
+                faceLine = faceLine + Trim(Str(h2x.ModelData.FixedIndices(h2x.ModelData.modnum)(i)(j * 3) + 1))
+                faceLine = faceLine + " " + Trim(Str(h2x.ModelData.FixedIndices(h2x.ModelData.modnum)(i)(j * 3 + 1) + 1)) + "/"
+                faceLine = faceLine + Trim(Str(h2x.ModelData.FixedIndices(h2x.ModelData.modnum)(i)(j * 3 + 1) + 1)) + "/"
+                faceLine = faceLine + Trim(Str(h2x.ModelData.FixedIndices(h2x.ModelData.modnum)(i)(j * 3 + 1) + 1))
+                faceLine = faceLine + " " + Trim(Str(h2x.ModelData.FixedIndices(h2x.ModelData.modnum)(i)(j * 3 + 2) + 1)) + "/"
+                faceLine = faceLine + Trim(Str(h2x.ModelData.FixedIndices(h2x.ModelData.modnum)(i)(j * 3 + 2) + 1)) + "/"
+                faceLine = faceLine + Trim(Str(h2x.ModelData.FixedIndices(h2x.ModelData.modnum)(i)(j * 3 + 2) + 1))
                 sw.WriteLine(faceLine)
 
             Next

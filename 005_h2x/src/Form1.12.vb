@@ -15,7 +15,7 @@ Partial Public Class Form1
         newbinary.ReadInt16()
         ' The stored Int32 minus SecondaryMagic is used as a file position, the same as at 37 and
         ' 79.
-        AIData.WeapReflex = newbinary.ReadInt32 - SecondaryMagic
+        AIData.WeapReflex = newbinary.ReadInt32 - map.SecondaryMagic
         ReDim AIData.weapnames(namecount - 1)
         For i = 0 To namecount - 1
             ' Weapon entries are 40 bytes each, with the ID at byte 4; entry 3 is read at
@@ -42,7 +42,7 @@ Partial Public Class Form1
             stream.Close()
             Exit Sub
         End If
-        AIData.AIIndexOffset = newbinary.ReadInt32 - SecondaryMagic
+        AIData.AIIndexOffset = newbinary.ReadInt32 - map.SecondaryMagic
         Dim j As Object
         scnrpanel.Controls.Clear()
         ReDim AIData.AILoc(LocChunk - 1)
@@ -86,7 +86,7 @@ Partial Public Class Form1
 
             newbinary.ReadInt16()
 
-            AIData.LocReflex(i) = (newbinary.ReadInt32 - SecondaryMagic)
+            AIData.LocReflex(i) = (newbinary.ReadInt32 - map.SecondaryMagic)
             ' A spawn count of 0 gives empty arrays, and the spawn loops then do nothing.
             Dim x1((AIData.LocCount(i) - 1))() As Single
             AIData.AILoc(i) = x1

@@ -110,7 +110,7 @@ Partial Public Class Form1
         PluginData.Controls.ReflexCount = 0
 
         ' v starts at 0, so fields before the first Reflexive read from the tag's own offset.
-        Reflexives.ReflexiveOffset(0) = Offset(map.SelectedTag)
+        Reflexives.ReflexiveOffset(0) = my.Offset(map.SelectedTag)
 
         ' p is the x position of the next control; each control adds its width plus 2 px.
         p = 10
@@ -119,7 +119,7 @@ Partial Public Class Form1
 again:
         If PluginData.Type(y) = "Reflexive" Then
 
-            m = Offset(map.SelectedTag)
+            m = my.Offset(map.SelectedTag)
             cur = 1
 
             x = 0
@@ -574,7 +574,7 @@ ahsdfjsdj:
                     TagTypeCombo.Items.Add(tagtypes.Items(g))
                 Next
                 If Not TagIDValue = -1 Then
-                    TagTypeCombo.SelectedIndex = TagTypeCombo.FindString(TagType(TagIDValue), 0)
+                    TagTypeCombo.SelectedIndex = TagTypeCombo.FindString(my.TagType(TagIDValue), 0)
                 Else
                     TagTypeCombo.SelectedIndex = 0
                 End If
@@ -601,7 +601,7 @@ ahsdfjsdj:
                     Dim fuk As Integer
 
                     For fuk = 0 To map.FileCount - 1
-                        If TagType(TagIDValue) = TagType(fuk) Then
+                        If my.TagType(TagIDValue) = my.TagType(fuk) Then
                             combobox1.Items.Add(my.Name(fuk))
                         End If
                     Next
@@ -609,7 +609,7 @@ ahsdfjsdj:
                 Else
                     Dim fuk As Integer
                     For fuk = 0 To map.FileCount - 1
-                        If TagTypeCombo.Items(0) = TagType(fuk) Then
+                        If TagTypeCombo.Items(0) = my.TagType(fuk) Then
                             combobox1.Items.Add(my.Name(fuk))
                         End If
                     Next

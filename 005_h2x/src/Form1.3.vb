@@ -587,7 +587,7 @@ Partial Public Class Form1
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.TreeView1)
         Me.Controls.Add(Me.Button6)
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.SizableToolWindow
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Sizable
         Me.Menu = Me.MainMenu1
         Me.Name = "Form1"
         Me.Text = "h2x"
