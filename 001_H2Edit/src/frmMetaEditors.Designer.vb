@@ -681,7 +681,7 @@
         '
         Me.lblMODEOffset.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.lblMODEOffset.Location = New System.Drawing.Point(80, 160)
+        Me.lblMODEOffset.Location = New System.Drawing.Point(80, 144)
         Me.lblMODEOffset.Name = "lblMODEOffset"
         Me.lblMODEOffset.Size = New System.Drawing.Size(232, 16)
         Me.lblMODEOffset.TabIndex = 13
@@ -690,7 +690,7 @@
         '
         Me.lblMODESize.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.lblMODESize.Location = New System.Drawing.Point(80, 144)
+        Me.lblMODESize.Location = New System.Drawing.Point(80, 160)
         Me.lblMODESize.Name = "lblMODESize"
         Me.lblMODESize.Size = New System.Drawing.Size(232, 16)
         Me.lblMODESize.TabIndex = 12
