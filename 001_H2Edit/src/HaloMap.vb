@@ -32,8 +32,8 @@ Public Class HaloMap
         Public tagCount As Long
         Public tagStart As String
 
-        Private Declare Function Compress Lib "zH1Compression.dll" Alias "compress2" (ByRef DestinationArray As Byte, ByRef DestLen As Integer, ByRef SourceArray As Byte, ByVal SourceLen As Integer, ByVal CompressionLevel As Integer) As Integer
-        Private Declare Function Uncompress Lib "zH1Compression.dll" Alias "uncompress" (ByRef DestinationArray As Byte, ByRef DestLen As Integer, ByRef SourceArray As Byte, ByVal SourceLen As Integer) As Integer
+        Private Declare Function Compress Lib "zH1Compression.dll" Alias "compress2" (ByRef DestinationArray As Byte, ByRef DestLen As Long, ByRef SourceArray As Byte, ByVal SourceLen As Long, ByVal CompressionLevel As Integer) As Integer
+        Private Declare Function Uncompress Lib "zH1Compression.dll" Alias "uncompress" (ByRef DestinationArray As Byte, ByRef DestLen As Long, ByRef SourceArray As Byte, ByVal SourceLen As Long) As Integer
 
 
         Function LoadMap()
@@ -709,6 +709,7 @@ Public Class HaloMap
             ReDim Return_Array(ArraySize - 1)
             Return_ErrorNum = Uncompress(Return_Array(0), ArraySize, ArrayToDecompress(0), CompleteArraySize)
             If (Return_ErrorNum <> Z_OK) Then Err.Raise(Return_ErrorNum, "ZCompressByteArray >> ZLIB.Uncompress()", GetErrorDescription(Return_ErrorNum))
+            ReDim Preserve Return_Array(ArraySize - 1)
 
             ' if you are here, everything worked ok
 

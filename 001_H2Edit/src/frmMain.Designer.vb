@@ -23,6 +23,12 @@ Partial Class frmMain
     Friend WithEvents mnuWindowsTags As System.Windows.Forms.MenuItem
     Friend WithEvents mnuWindowsHexEdit As System.Windows.Forms.MenuItem
     Friend WithEvents stbStatus As System.Windows.Forms.StatusBar
+    Friend WithEvents mnuTools As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuToolsHexUtilities As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuToolsBlankSpaceInject As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuToolsRebuild As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuHelp As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuHelpAbout As System.Windows.Forms.MenuItem
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
@@ -32,15 +38,21 @@ Partial Class frmMain
         Me.mnuWindowsTags = New System.Windows.Forms.MenuItem
         Me.mnuWindowsHexEdit = New System.Windows.Forms.MenuItem
         Me.stbStatus = New System.Windows.Forms.StatusBar
+        Me.mnuTools = New System.Windows.Forms.MenuItem
+        Me.mnuToolsHexUtilities = New System.Windows.Forms.MenuItem
+        Me.mnuToolsBlankSpaceInject = New System.Windows.Forms.MenuItem
+        Me.mnuToolsRebuild = New System.Windows.Forms.MenuItem
+        Me.mnuHelp = New System.Windows.Forms.MenuItem
+        Me.mnuHelpAbout = New System.Windows.Forms.MenuItem
         Me.SuspendLayout()
         '
         'MainMenu1
         '
-        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuWindows})
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuTools, Me.mnuWindows, Me.mnuHelp})
         '
         'mnuWindows
         '
-        Me.mnuWindows.Index = 0
+        Me.mnuWindows.Index = 1
         Me.mnuWindows.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuWindowsMapTools, Me.mnuWindowsTags, Me.mnuWindowsHexEdit})
         Me.mnuWindows.Text = "&Windows"
         '
@@ -58,6 +70,38 @@ Partial Class frmMain
         '
         Me.mnuWindowsHexEdit.Index = 2
         Me.mnuWindowsHexEdit.Text = "Meta Editors"
+        '
+        'mnuTools
+        '
+        Me.mnuTools.Index = 0
+        Me.mnuTools.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuToolsHexUtilities, Me.mnuToolsBlankSpaceInject, Me.mnuToolsRebuild})
+        Me.mnuTools.Text = "&Tools"
+        '
+        'mnuToolsHexUtilities
+        '
+        Me.mnuToolsHexUtilities.Index = 0
+        Me.mnuToolsHexUtilities.Text = "Hex Utilities"
+        '
+        'mnuToolsBlankSpaceInject
+        '
+        Me.mnuToolsBlankSpaceInject.Index = 1
+        Me.mnuToolsBlankSpaceInject.Text = "Insert Blank Space in Meta"
+        '
+        'mnuToolsRebuild
+        '
+        Me.mnuToolsRebuild.Index = 2
+        Me.mnuToolsRebuild.Text = "Rebuild Map"
+        '
+        'mnuHelp
+        '
+        Me.mnuHelp.Index = 2
+        Me.mnuHelp.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuHelpAbout})
+        Me.mnuHelp.Text = "&Help"
+        '
+        'mnuHelpAbout
+        '
+        Me.mnuHelpAbout.Index = 0
+        Me.mnuHelpAbout.Text = "About"
         '
         'stbStatus
         '
