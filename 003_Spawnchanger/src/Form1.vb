@@ -213,8 +213,8 @@ out:
             ' Subtracting secmagic turns the stored pointer into a file position.
             pos = binaryread.ReadInt32 - secmagic
             combo1.Items.Clear()
-            ' Indices 0 through irange inclusive are listed, so there are irange + 1 items.
-            For y As Long = 0 To irange
+            ' Indices 0 through irange - 1 are listed, one item for each entry of the block.
+            For y As Long = 0 To irange - 1
                 combo1.Items.Add(y)
             Next
             binaryread.BaseStream.Close()
@@ -254,8 +254,8 @@ out:
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        ' globalamount is inclusive, matching the combo list.
-        For x As Long = 0 To globalamount
+        ' globalamount is the entry count, matching the combo list.
+        For x As Long = 0 To globalamount - 1
             writey(x)
         Next
     End Sub

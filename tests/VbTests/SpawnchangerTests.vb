@@ -31,4 +31,54 @@ Public Class SpawnchangerTests
         Assert.Equal(7.25F, TestMap.ReadSingle(path, block + 2 * 52))
         Assert.Equal(1.5F, TestMap.ReadSingle(path, block + 2 * 52 + 12))
     End Sub
+
+    ' Change All writes every entry of the block and none past it (the block holds count entries).
+    <Fact>
+    Public Sub ChangeAllWritesEachEntryOfTheBlockOnly()
+        Dim block As Integer
+        Dim path = MapWithSpawns(3, block)
+        Using f As New Form1(), d As New Dialogs(path)
+            f.Show()
+            f.OpenToolStripMenuItem.PerformClick()
+            Assert.Equal(3, f.combo1.Items.Count)
+            f.combo1.Text = "0"
+            f.TextBox1.Text = "9"
+            f.Button2.PerformClick()
+        End Using
+        For i = 0 To 2
+            Assert.Equal(9.0F, TestMap.ReadSingle(path, block + i * 52))
+        Next
+        Assert.Equal(3.5F, TestMap.ReadSingle(path, block + 3 * 52))
+    End Sub
+
+    <Fact>
+    Public Sub ChangeRangeWritesFromFirstToLast()
+        Dim block As Integer
+        Dim path = MapWithSpawns(4, block)
+        Using f As New Form1(), d As New Dialogs(path, "1to2")
+            f.Show()
+            f.OpenToolStripMenuItem.PerformClick()
+            f.combo1.Text = "0"
+            f.TextBox2.Text = "-4"
+            f.Button3.PerformClick()
+        End Using
+        Dim ys = Enumerable.Range(0, 4).Select(Function(i) TestMap.ReadSingle(path, block + i * 52 + 4)).ToArray()
+        Assert.Equal({0.0F, -4.0F, -4.0F, 0.0F}, ys)
+        Assert.Equal(0.5F, TestMap.ReadSingle(path, block))
+    End Sub
+
+    <Fact>
+    Public Sub ResignWritesTheSignature()
+        Dim block As Integer
+        Dim path = MapWithSpawns(1, block)
+        Using f As New Form1(), d As New Dialogs(path)
+            f.Show()
+            f.OpenToolStripMenuItem.PerformClick()
+            IO.File.WriteAllBytes(path, IO.File.ReadAllBytes(path).Concat({1, 2, 3, 4}.Select(Function(b) CByte(b))).ToArray())
+            f.ResignToolStripMenuItem.PerformClick()
+            Dim bytes = IO.File.ReadAllBytes(path)
+            Assert.Equal(TestMap.Signature(bytes), BitConverter.ToInt32(bytes, 720))
+            Assert.Equal("Done. New signature is " & Hex(TestMap.Signature(bytes)), d.Shown.Single())
+        End Using
+    End Sub
 End Class
