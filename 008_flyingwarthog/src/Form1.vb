@@ -263,14 +263,14 @@ Public Class Form1
 
         If RadioButton1.Checked Then
             REM yes, it's flying
-            Dim pus As Long = 65554
+            Dim pus As Integer = 65554
             tes.BaseStream.Seek(warthog1DataTAG, System.IO.SeekOrigin.Begin)
             tes.Write(pus)
         End If
 
         If RadioButton2.Checked Then
             REM no, it's not flying
-            Dim pus As Long = 327688
+            Dim pus As Integer = 327688
             tes.BaseStream.Seek(warthog1DataTAG, System.IO.SeekOrigin.Begin)
             tes.Write(pus)
         End If
@@ -278,10 +278,10 @@ Public Class Form1
         REM side seat
         If RadioButton3.Checked Then
 
-            Dim pus As Long = 294928
+            Dim pus As Integer = 294928
             tes.BaseStream.Seek(warthog1DataTAG2, System.IO.SeekOrigin.Begin)
             tes.Write(pus)
-            Dim pus2 As Long = 294932
+            Dim pus2 As Integer = 294932
             tes.BaseStream.Seek(warthog1DataTAG3, System.IO.SeekOrigin.Begin)
             tes.Write(pus2)
 
@@ -291,10 +291,10 @@ Public Class Form1
 
         REM not the side seat
         If RadioButton4.Checked Then
-            Dim pus As Long = 294932
+            Dim pus As Integer = 294932
             tes.BaseStream.Seek(warthog1DataTAG2, System.IO.SeekOrigin.Begin)
             tes.Write(pus)
-            Dim pus2 As Long = 4208
+            Dim pus2 As Integer = 4208
             tes.BaseStream.Seek(warthog1DataTAG3, System.IO.SeekOrigin.Begin)
             tes.Write(pus2)
         End If
