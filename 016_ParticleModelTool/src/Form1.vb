@@ -91,7 +91,7 @@ Public Class Form1
             For x As Integer = 0 To StrnG.Length - 2
                 REStrnG = REStrnG & StrnG(x + 1)
             Next
-            sfd.FileName = REStrnG
+            sfd.FileName = REStrnG.TrimEnd(Chr(0))
 
             If sfd.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim savefile As String = sfd.FileName
@@ -461,7 +461,7 @@ Public Class Form1
         ' An index of 0 is taken as lookup failure, and nothing is written.
         If index = 0 Then MsgBox("Could not Index dependency(failed).") : Exit Sub
 
-        Dim Tagid As Long = Halomap.H2Tag(index).TagID
+        Dim Tagid As Integer = Halomap.H2Tag(index).TagID
         Dim bw As New BinaryWriter(New FileStream(MapPath, FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.ReadWrite))
         ' This is the same meta + 28 shader reference that ListBox1_SelectedIndexChanged reads.
         bw.BaseStream.Position = Me.MetaOffset + 28
