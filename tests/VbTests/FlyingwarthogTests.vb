@@ -56,4 +56,13 @@ Public Class FlyingwarthogTests
         Assert.Equal(4208, TestMap.ReadInt32(path, hog.Offset + 1612))
         Assert.Equal(oldSig, TestMap.ReadInt32(path, 720))
     End Sub
+
+    <Fact>
+    Public Sub ExitClosesTheWindow()
+        Using f As New Form1()
+            f.Show()
+            f.ExitToolStripMenuItem.PerformClick()
+            Assert.True(f.IsDisposed)
+        End Using
+    End Sub
 End Class
