@@ -21,12 +21,12 @@ Public Class frmMetaEditors
         MainSc.SaveDependencyChanges()
     End Sub
     Private Sub radDependencies_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radDependencies.Click
-        DependLoneClick()
         MainSc.DependType = 1
+        DependLoneClick()
     End Sub
     Private Sub radLoneIDs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radLoneIDs.Click
-        DependLoneClick()
         MainSc.DependType = 2
+        DependLoneClick()
     End Sub
     ''' <summary>
     ''' Buttons here and on MapSc stay disabled while the list is read, then are enabled again. The
@@ -51,6 +51,7 @@ Public Class frmMetaEditors
     ''' Reflexives mode hides the swap controls and uses DependType 3.
     ''' </summary>
     Private Sub radReflexives_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radReflexives.Click
+        MainSc.DependType = 3
         MainSc.DisableButtons()
         MapSc.butFixEncryption.Enabled = False
         MapSc.butRebuild.Enabled = False
@@ -64,7 +65,6 @@ Public Class frmMetaEditors
         cmbSwapTagClass.Hide()
         lblDependencyLoneID.Hide()
         cmbSwapDependency.Hide()
-        MainSc.DependType = 3
     End Sub
     ''' <summary>
     ''' Save stays unusable until an entry has been picked.
