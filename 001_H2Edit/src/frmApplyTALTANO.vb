@@ -49,9 +49,11 @@ Public Class frmApplyTALTANO
         TALTANOStream = New FileStream(txtTALTANOPatch.Text, FileMode.Open)
         TALTANOReader = New BinaryReader(TALTANOStream)
 
-        ' The first four bytes are read one by one as characters, so the bytes 50 50 46 33 give
-        ' "TALTANO3".
+        ' The first eight bytes are read one by one as characters, so the bytes 54 41 4C 54 41 4E
+        ' 4F 33 give "TALTANO3".
         TALTANOMagic = Chr(TALTANOReader.ReadByte) & Chr(TALTANOReader.ReadByte) & _
+                   Chr(TALTANOReader.ReadByte) & Chr(TALTANOReader.ReadByte) & _
+                   Chr(TALTANOReader.ReadByte) & Chr(TALTANOReader.ReadByte) & _
                    Chr(TALTANOReader.ReadByte) & Chr(TALTANOReader.ReadByte)
         ' An unknown tag leaves strTALTANOVer unset, so the version label comes out blank.
         Select Case TALTANOMagic

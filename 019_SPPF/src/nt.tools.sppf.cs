@@ -48,8 +48,7 @@ namespace SPPF {
 			final.Close();
 			taltano.Close();
 
-			File.Delete(sppfFile);
-			File.Move(origFile + ".sppf.tmp", sppfFile);
+			File.Delete(origFile + ".sppf.tmp");
 		}
 		/// <summary>
 		/// Applies one chunk to one section. Each record is an int32 offset, an int32 length and
