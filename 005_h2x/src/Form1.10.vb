@@ -141,9 +141,9 @@ Partial Public Class Form1
                     Dim line
                     line = ""
                     ' The shared maps are looked for in the same folder as the opened map.
-                    If bitm.ExternalMap(i)(ii) = 1 Then line = Mid(OpenFileDialog1.FileName, 1, OpenFileDialog1.FileName.LastIndexOf("\") + 1) & "mainmenu.map"
-                    If bitm.ExternalMap(i)(ii) = 2 Then line = Mid(OpenFileDialog1.FileName, 1, OpenFileDialog1.FileName.LastIndexOf("\") + 1) & "shared.map"
-                    If bitm.ExternalMap(i)(ii) = 3 Then line = Mid(OpenFileDialog1.FileName, 1, OpenFileDialog1.FileName.LastIndexOf("\") + 1) & "single_player_shared.map"
+                    If bitm.ExternalMap(i)(ii) = 1 Then line = Mid(OpenFileDialog1.FileName, 1, OpenFileDialog1.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "mainmenu.map"
+                    If bitm.ExternalMap(i)(ii) = 2 Then line = Mid(OpenFileDialog1.FileName, 1, OpenFileDialog1.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "shared.map"
+                    If bitm.ExternalMap(i)(ii) = 3 Then line = Mid(OpenFileDialog1.FileName, 1, OpenFileDialog1.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "single_player_shared.map"
                     Dim fstr2 As New System.IO.FileStream(line, System.IO.FileMode.Open)
                     Dim binr2 As New System.IO.BinaryReader(fstr2)
                     ' An empty shared map leaves at once, so later textures get no data and the
@@ -223,7 +223,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub ListView3_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ListView3_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView3.SelectedIndexChanged
         Dim i, ii
 
         For i = 0 To ListView3.Items.Count - 1

@@ -322,10 +322,11 @@ ahsdfjsdj:
             TabXXX(xx - 1).Controls.Add(ComboBox1)
             ' Stores the selector's index within its tab, the layout entry it stands for and the
             ' tab, all under one ReflexCount index.
-            PluginData.Controls.ReflexiveControlNumber(PluginData.Controls.ReflexCount) = Tabs.ControlCount(xx - 1)
-            PluginData.Controls.ReflexiveControlLoc(PluginData.Controls.ReflexCount) = v
+            PluginData.Controls.ReflexiveControlNumber(PluginData.Controls.ReflexCount) = CInt(Tabs.ControlCount(xx - 1))
+            PluginData.Controls.ReflexiveControlLoc2(PluginData.Controls.ReflexCount) = v
             PluginData.Controls.ReflexiveTab(PluginData.Controls.ReflexCount) = xx - 1
             PluginData.Controls.ReflexCount = PluginData.Controls.ReflexCount + 1
+            PluginData.Controls.Type(PluginData.Controls.Count) = "Reflexive"
             PluginData.Controls.Count = PluginData.Controls.Count + 1
             Tabs.ControlCount(xx - 1) = Tabs.ControlCount(xx - 1) + 1
             Application.DoEvents()

@@ -23,9 +23,9 @@ Partial Public Class Form1
         Dim pickbox As ComboBox
         For k = 0 To PluginData.Controls.ReflexCount - 1
             pickbox = TabXXX(PluginData.Controls.ReflexiveTab(k)).Controls.Item(PluginData.Controls.ReflexiveControlNumber(k))
-            Reflexives.ReflexPosition(PluginData.Controls.ReflexiveControlLoc(k)) = pickbox.SelectedIndex
+            Reflexives.ReflexPosition(PluginData.Controls.ReflexiveControlLoc2(k)) = pickbox.SelectedIndex
         Next
-        Dim txt = Application.StartupPath & "\plugins\" & my.TagType(map.SelectedTag) & ".txt"
+        Dim txt = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "plugins", my.TagType(map.SelectedTag) & ".txt")
         Plugin(txt) 'txt goes into Pluginbutton also
         pluginpanel.SelectedIndex = cur
     End Sub
@@ -103,7 +103,7 @@ Partial Public Class Form1
                 Next
             End If
             If PluginData.Controls.Type(k) = "Flag" Then
-                Dim convar As CheckBox = CType(TabXXX(tabcount).Controls.Item(k), CheckBox)
+                Dim convar As CheckBox = CType(TabXXX(tabcount).Controls.Item(tabcontrolcount), CheckBox)
                 Dim length As Object = OtherStuff(PluginData.Controls.ReflexiveControlLoc(k))
                 ' OtherStuff holds a bit number. PowLoc is the byte past the field offset and
                 ' BitLoc the bit within that byte; e.g. bit 10 gives byte 1, BitLoc 2.
@@ -149,8 +149,8 @@ Partial Public Class Form1
             If PluginData.Controls.Type(k) = "Ident" Then
                 ' The tag type box sits right before the name box, and both selections must
                 ' match one tag for its ident to be used.
-                Dim sel As ComboBox = CType(TabXXX(tabcount).Controls.Item(PluginData.Controls.ReflexiveControlNumber(k) - 1), ComboBox)
-                Dim pick As ComboBox = CType(TabXXX(tabcount).Controls.Item(PluginData.Controls.ReflexiveControlNumber(k)), ComboBox)
+                Dim sel As ComboBox = CType(TabXXX(tabcount).Controls.Item(tabcontrolcount - 1), ComboBox)
+                Dim pick As ComboBox = CType(TabXXX(tabcount).Controls.Item(tabcontrolcount), ComboBox)
                 ' "Nulled Out" or no matching tag writes -1 as a 4-byte value.
                 Dim ident As Integer = -1
                 If pick.Items.Item(pick.SelectedIndex) <> "Nulled Out" Then
@@ -166,7 +166,7 @@ Partial Public Class Form1
                 bw.Write(ident)
             End If
             If PluginData.Controls.Type(k) = "Index16" Then
-                Dim pick As ComboBox = CType(TabXXX(tabcount).Controls.Item(PluginData.Controls.ReflexiveControlNumber(k)), ComboBox)
+                Dim pick As ComboBox = CType(TabXXX(tabcount).Controls.Item(tabcontrolcount), ComboBox)
                 Dim value As Int16 = CShort(pick.SelectedIndex)
                 ' The last list entry stands for none and is written as -1.
                 If pick.SelectedIndex = pick.Items.Count - 1 Then
@@ -206,17 +206,17 @@ Partial Public Class Form1
             ' ReDim without Preserve clears every reflexive position to 0, so a fresh panel
             ' starts at the first entry of each reflexive.
             ReDim Reflexives.ReflexPosition(100000)
-            ' The plugin file is chosen by tag type, e.g. plugins\mode.txt under the startup
+            ' The plugin file is chosen by tag type, e.g. plugins\mode.txt under the program's
             ' folder.
-            Dim txt = Application.StartupPath & "\plugins\" & my.TagType(map.SelectedTag) & ".txt"
+            Dim txt = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "plugins", my.TagType(map.SelectedTag) & ".txt")
             Plugin(txt) 'txt goes into Pluginbutton also
         End If
     End Sub
     Private Sub PluginIdentTagTypeChange(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim cur As ComboBox = CType(sender, ComboBox)
-        Dim num = pluginpanel.Controls.IndexOf(cur)
-        ' The matching name box is the next control in pluginpanel.
-        Dim other As ComboBox = CType(pluginpanel.Controls.Item(num + 1), ComboBox)
+        Dim num = cur.Parent.Controls.IndexOf(cur)
+        ' The matching name box is the next control on the tab page.
+        Dim other As ComboBox = CType(cur.Parent.Controls.Item(num + 1), ComboBox)
         other.Items.Clear()
         Dim k
         For k = 0 To map.FileCount - 1

@@ -44,7 +44,7 @@ Partial Public Class Form1
                         ' ReDim without Preserve clears the reflexive positions before each plugin
                         ' load.
                         ReDim Reflexives.ReflexPosition(100000)
-                        filename = Application.StartupPath & "\plugins\" & my.TagType(map.SelectedTag) & ".txt"
+                        filename = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "plugins", my.TagType(map.SelectedTag) & ".txt")
                         Plugin(filename)
                     End If
                     If modelPanel.Visible = True Then
@@ -160,13 +160,13 @@ Partial Public Class Form1
                 externalfile = ""
                 If anim.ExternalMap(countsub) = 1 Then
                     ' Shared maps are looked for in the same folder as the open map.
-                    externalfile = Mid(OpenFileDialog1.FileName, 1, OpenFileDialog1.FileName.LastIndexOf("\") + 1) & "mainmenu.map"
+                    externalfile = Mid(OpenFileDialog1.FileName, 1, OpenFileDialog1.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "mainmenu.map"
                 End If
                 If anim.ExternalMap(countsub) = 2 Then
-                    externalfile = Mid(OpenFileDialog1.FileName, 1, OpenFileDialog1.FileName.LastIndexOf("\") + 1) & "shared.map"
+                    externalfile = Mid(OpenFileDialog1.FileName, 1, OpenFileDialog1.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "shared.map"
                 End If
                 If anim.ExternalMap(countsub) = 3 Then
-                    externalfile = Mid(OpenFileDialog1.FileName, 1, OpenFileDialog1.FileName.LastIndexOf("\") + 1) & "single_player_shared.map"
+                    externalfile = Mid(OpenFileDialog1.FileName, 1, OpenFileDialog1.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "single_player_shared.map"
                 End If
                 Dim bss As IO.FileStream = New IO.FileStream(CStr(externalfile), FileMode.Open)
                 Dim brr As BinaryReader = New BinaryReader(bss)

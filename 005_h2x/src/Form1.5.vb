@@ -192,9 +192,9 @@ Partial Public Class Form1
         For pos = 0 To ref.PacketCount(2) - 1
             Dim filename = ""
             If h2x.ModelData.ExternalMap(pos) = 0 Then filename = OpenFileDialog1.FileName
-            If h2x.ModelData.ExternalMap(pos) = 1 Then filename = Mid(OpenFileDialog1.FileName, 1, OpenFileDialog1.FileName.LastIndexOf("\") + 1) & "mainmenu.map"
-            If h2x.ModelData.ExternalMap(pos) = 2 Then filename = Mid(OpenFileDialog1.FileName, 1, OpenFileDialog1.FileName.LastIndexOf("\") + 1) & "shared.map"
-            If h2x.ModelData.ExternalMap(pos) = 3 Then filename = Mid(OpenFileDialog1.FileName, 1, OpenFileDialog1.FileName.LastIndexOf("\") + 1) & "single_player_shared.map"
+            If h2x.ModelData.ExternalMap(pos) = 1 Then filename = Mid(OpenFileDialog1.FileName, 1, OpenFileDialog1.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "mainmenu.map"
+            If h2x.ModelData.ExternalMap(pos) = 2 Then filename = Mid(OpenFileDialog1.FileName, 1, OpenFileDialog1.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "shared.map"
+            If h2x.ModelData.ExternalMap(pos) = 3 Then filename = Mid(OpenFileDialog1.FileName, 1, OpenFileDialog1.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "single_player_shared.map"
 
 
             fs = New IO.FileStream(filename, IO.FileMode.Open)

@@ -38,14 +38,14 @@ Partial Public Class Form1
         bin.Close()
         out.Close()
 
-        ' Scan and the model or animation gathering run only while Scanned is False. Later exports
-        ' of this map reuse the results left by the first run.
+        ' Scan runs only while Scanned is False; the model or animation data is gathered for
+        ' every export, so it is the selected tag's.
         If map.Scanned = False Then
             Scan(my.Offset(map.SelectedTag), my.Size(map.SelectedTag))
             map.Scanned = True
-            If my.TagType(map.SelectedTag) = "mode" Then ModelData(my.Offset(map.SelectedTag), my.Size(map.SelectedTag))
-            If my.TagType(map.SelectedTag) = "jmad" Then AnimationData(my.Offset(map.SelectedTag), my.Size(map.SelectedTag))
         End If
+        If my.TagType(map.SelectedTag) = "mode" Then ModelData(my.Offset(map.SelectedTag), my.Size(map.SelectedTag))
+        If my.TagType(map.SelectedTag) = "jmad" Then AnimationData(my.Offset(map.SelectedTag), my.Size(map.SelectedTag))
 
         ' FileMode.Create overwrites any existing file of that name.
         out = New FileStream(SaveFileDialog1.FileName, FileMode.Create)

@@ -63,13 +63,13 @@ Partial Public Class Form1
             s2.Close()
 
             'scan meta
-            If my.TagType(map.SelectedTag) = "mode" Then
+            If my.TagType(map.SelectedTag) = "mode" Or my.TagType(map.SelectedTag) = "jmad" Then
                 If map.Scanned = False Then
                     Scan(my.Offset(map.SelectedTag), my.Size(map.SelectedTag))
                     map.Scanned = True
                     ShowIt(True)
                 End If
-                ModelData(my.Offset(map.SelectedTag), my.Size(map.SelectedTag))
+                If my.TagType(map.SelectedTag) = "mode" Then ModelData(my.Offset(map.SelectedTag), my.Size(map.SelectedTag)) Else AnimationData(my.Offset(map.SelectedTag), my.Size(map.SelectedTag))
 
             End If
 
@@ -399,7 +399,7 @@ end3:
                 Dim lo As String = r8.ReadLine
                 ' The first .rawd line holds the incoming animation's total raw size from
                 ' character 17.
-                Dim totaltotal = Val(Mid(lo, 17, Len(lo) - 17))
+                Dim totaltotal = Val(Mid(lo, 17, Len(lo) - 16))
                 Dim lemodel As Object = r8.ReadLine
                 themodel = Val(Mid(lemodel, 10, 1))
                 Dim lz As String = ""
@@ -550,9 +550,16 @@ end3:
 
                 TotalSize = 0
                 q = 0
+                ' A "Count|n" line starts the next bitmap's pieces, which Save Meta wrote as
+                ' (bitmap)(piece).raw.
+                Dim RawFile(500) As String
+                Dim pk As Integer = -1, pc As Integer = 0
                 Do
                     lz = r8.ReadLine
-                    If lz <> "" Then
+                    If Mid(lz, 1, 6) = "Count|" Then
+                        pk = pk + 1 : pc = 0
+                    ElseIf lz <> "" Then
+                        RawFile(q) = "(" + Trim(Str(pk)) + ")(" + Trim(Str(pc)) + ")" : pc = pc + 1
                         RawName(q) = Mid(lz, 1, lz.IndexOf("|"))
                         TotalSize = TotalSize + RawName(q)
                         RawOffset(q) = Val(Mid(lz, lz.IndexOf("|") + 2, Len(lz) - lz.IndexOf("|") + 2))
@@ -567,9 +574,9 @@ end3:
 
                 Dim model As Boolean = False
 
-                ' Internal bitmap raw is copied only when the selected tag's type is "mode" and
+                ' Internal bitmap raw is copied only when the selected tag's type is "bitm" and
                 ' the first raw block of the replaced bitmap is internal.
-                If RawSize(0) = 0 And themodel = 0 And bitm.ExternalMap(0)(0) = 0 And my.TagType(map.SelectedTag) = "mode" Then
+                If RawSize(0) = 0 And themodel = 0 And bitm.ExternalMap(0)(0) = 0 And my.TagType(map.SelectedTag) = "bitm" Then
                     Dim yesnan = MsgBox("Do you want to inject the raw data too?", MsgBoxStyle.YesNo)
                     If yesnan <> vbYes Then GoTo finish
                     Dim k, sizee As Object
@@ -578,7 +585,7 @@ end3:
 
                         If RawSize(sizee) = 0 And themodel = 0 Then
 
-                            Dim s8z As New FileStream(OpenFileDialog2.FileName + "(" + Trim(Str(sizee)) + ").raw", FileMode.Open)
+                            Dim s8z As New FileStream(OpenFileDialog2.FileName + RawFile(sizee) + ".raw", FileMode.Open)
 
                             Dim r8q As New BinaryReader(s8z)
 
@@ -604,7 +611,7 @@ end3:
                         Dim yesnan = MsgBox("Reference bitmap external raw data?", MsgBoxStyle.YesNo)
                         If yesnan <> vbYes Then GoTo finish
                         model = True
-                    ElseIf themodel = 0 And RawSize(0) = 0 And (bitm.ExternalMap(0)(0) <> 0 Or my.TagType(map.SelectedTag) <> "mode") Then
+                    ElseIf themodel = 0 And RawSize(0) = 0 And (bitm.ExternalMap(0)(0) <> 0 Or my.TagType(map.SelectedTag) <> "bitm") Then
                         MsgBox("The raw data for the bitmap you are injecting was not located externally. You must inject over another internal model for it to work.")
                         GoTo finish
                     End If
@@ -614,12 +621,21 @@ end3:
                 Dim filesize As Object = 0
                 Dim i As Object
                 Dim yyu As New BinaryReader(s)
+                ' The bitmaps are the 116-byte entries of the reflexive at 72, each with its first
+                ' raw offset at +28.
+                Dim bref As Integer = 0
+                For i = 0 To import.Count - 1
+                    If import.Location(i) = 72 And import.IsReflex(i) = True Then
+                        bref = i
+                        Exit For
+                    End If
+                Next
                 ' The pointer for each entry advances by the gap between consecutive raw offsets.
                 ' Example: offsets 1000 and 1600 put the second entry at base + 600. The base is
                 ' either the replaced bitmap's first raw offset or the external offset of the
                 ' first chunk.
-                For i = 0 To import.PacketCount(2) - 1
-                    w.Seek(my.Offset(map.SelectedTag) + import.TranslationMinusOffset(2) + 56 + (i * 92), SeekOrigin.Begin)
+                For i = 0 To import.PacketCount(bref) - 1
+                    w.Seek(my.Offset(map.SelectedTag) + import.TranslationMinusOffset(bref) + 28 + (i * 116), SeekOrigin.Begin)
                     If model = False Then
                         Dim v As Integer
                         v = bitm.RawOffset(0)(0) + filesize
@@ -646,7 +662,7 @@ end3:
                         w.Write(flagged)
                     End If
 
-                    If i < import.PacketCount(2) - 1 Then
+                    If i < import.PacketCount(bref) - 1 Then
                         filesize = filesize + (RawOffset(i + 1) - RawOffset(i))
                     End If
 

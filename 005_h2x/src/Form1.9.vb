@@ -103,7 +103,7 @@ Partial Public Class Form1
                     ' separator. For "1A - name - 40", dash is 10 and the text taken is "40". Mid
                     ' stops at the end of the string, so the long length does no harm.
                     here = Mid(tw, dash + 3, Len(tw) - dash + 3)
-                    off = Convert.ToInt64(here, 16)
+                    off = Convert.ToInt64(here, 10)
 
                     ms = ListView1.Items(chart).Text.IndexOf("-")
                     Dim intData As Int16
@@ -118,7 +118,7 @@ Partial Public Class Form1
                         nullData = 0
                         ' A 4-byte zero clears the index, the zero byte and the length together.
                         far.Write(nullData)
-                        ListView1.Items.Item(chart).Text = (Hex(nullData) & " - " & names.SelectedItem & " - " & Hex(off))
+                        ListView1.Items.Item(chart).Text = (Hex(nullData) & " - " & names.SelectedItem & " - " & Trim(Str(off)))
                     Else
 
                         ' The names list starts at item 1, so combo index i stands for item i + 1.
@@ -132,7 +132,7 @@ Partial Public Class Form1
                         far.Write(intData)
                         far.Write(NullBytes)
                         far.Write(itemsize)
-                        ListView1.Items.Item(chart).Text = (Hex(intData) & " - " & names.SelectedItem & " - " & Hex(off))
+                        ListView1.Items.Item(chart).Text = (Hex(intData) & " - " & names.SelectedItem & " - " & Trim(Str(off)))
                     End If
                     far.Close()
                     file.Close()
