@@ -108,10 +108,8 @@ Partial Public Class frmMain
         If MetaEditorsSc.lstDependancyInfo.SelectedItems.Count = 0 Or DependType = 3 Then Exit Sub
         Dim x As Integer = MetaEditorsSc.lstDependancyInfo.SelectedItems(0).Tag
         Dim id As Long = CLng(If(DependType = 1, DependMap.a.ScannedDependancys(x).DepTagID, DependMap.a.ScannedLoneIDs(x).loneTagID))
-        For Each classNode As TreeNode In TagsSc.treTagInfo.Nodes
-            For Each pathNode As TreeNode In classNode.Nodes
-                If Map.tag(pathNode.Tag).identifier = id Then TagsSc.treTagInfo.SelectedNode = pathNode
-            Next
+        For i As Integer = 1 To Map.tagCount
+            If Map.tag(i).identifier = id Then FindNodes(i)
         Next
     End Sub
 

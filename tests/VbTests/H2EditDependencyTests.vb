@@ -7,20 +7,13 @@ Public Class H2EditDependencyTests
     ' weap C; the map is opened and A selected in the tag tree, the Dependencies tab shown.
     Private Shared Function OpenWeapA(ByRef m As TestMap) As String
         m = New TestMap()
-        Dim b = m.Add("bitm", "textures\b", 16)
+        Dim b = m.Add("bitm", "textures\b", 76)
         Dim a = m.Add("weap", "objects\weapons\a", 32)
         Dim c = m.Add("weap", "objects\weapons\c", 16)
         a.SetReference(0, b).SetInt32(12, c.Id).SetInt32(16, 2).SetInt32(20, a.Pointer + 24)
         Dim path = m.Save()
-        H2Edit.MapSc.Show()
-        Using d As New Dialogs(path) : H2Edit.MapSc.butOpen.PerformClick() : End Using
-        H2Edit.TagsSc.Show()
-        For Each n As TreeNode In H2Edit.TagsSc.treTagInfo.Nodes
-            For Each p As TreeNode In n.Nodes
-                If CInt(p.Tag) = 2 Then H2Edit.TagsSc.treTagInfo.SelectedNode = p
-            Next
-        Next
-        H2Edit.MetaEditorsSc.Show()
+        OpenMap(path)
+        SelectTag(2)
         H2Edit.MetaEditorsSc.tabEditors.SelectedTab = H2Edit.MetaEditorsSc.tabDependencies
         Return path
     End Function

@@ -18,13 +18,7 @@ Public Class H2EditMapTests
 
     ''' <summary>Closes whatever an earlier test left open, then opens the map with Open Map; returns the messages shown.</summary>
     Private Shared Function Open(path As String) As List(Of String)
-        MapSc.Show()
-        TagsSc.Show()
-        If MapSc.butClose.Visible Then MapSc.butClose.PerformClick()
-        Using d As New Dialogs(path)
-            MapSc.butOpen.PerformClick()
-            Return d.Shown
-        End Using
+        Return OpenMap(path)
     End Function
 
     Private Shared Function NodeOf(index As Integer) As TreeNode
@@ -200,7 +194,7 @@ Public Class H2EditMapTests
         Dim plain = H1Map()
         Dim path = IO.Path.Combine(TestMap.NewFolder(), "h1.map")
         File.WriteAllBytes(path, Compressed(plain))
-        MapSc.Show()
+        ShowProgram()
         Using d As New Dialogs(path)
             MapSc.butDecompress.PerformClick()
             Assert.Equal({"Done decompressing map"}, d.Shown)
@@ -237,7 +231,7 @@ Public Class H2EditMapTests
 
     <Fact>
     Public Sub WindowsMenuShowsAndHidesTheToolWindowsWhichOnlyHideOnClose()
-        TagsSc.Show()
+        ShowProgram()
         MainSc.mnuWindowsTags.PerformClick()
         Assert.False(TagsSc.Visible)
         Assert.False(MainSc.mnuWindowsTags.Checked)

@@ -28,15 +28,9 @@ Public Class H2EditMetaTests
     End Sub
 
     Private Sub OpenAndSelect(index As Integer)
-        H2Edit.MapSc.Show() : H2Edit.TagsSc.Show()
-        If Not H2Edit.MapSc.butOpen.Visible Then H2Edit.MapSc.butClose.PerformClick()
-        Using d As New Dialogs(mapPath) : H2Edit.MapSc.butOpen.PerformClick() : End Using
+        OpenMap(mapPath)
         H2Edit.TagsSc.cbxRecursive.Checked = False
-        For Each c As TreeNode In H2Edit.TagsSc.treTagInfo.Nodes
-            For Each n As TreeNode In c.Nodes
-                If CInt(n.Tag) = index Then H2Edit.TagsSc.treTagInfo.SelectedNode = n
-            Next
-        Next
+        SelectTag(index)
         Assert.Equal(index, H2Edit.MainSc.curPosition)
     End Sub
 

@@ -6,19 +6,12 @@ Imports TestMaps
 Public Class H2EditRawDataTests
     ' Opens the map and selects the tag's node as a user would, then runs what DisplayTagInfo runs.
     Private Shared Sub OpenAndSelect(path As String, tagPath As String)
-        H2Edit.MapSc.Show()
-        If H2Edit.MapSc.butClose.Visible And Not H2Edit.MapSc.butOpen.Visible Then H2Edit.MapSc.butClose.PerformClick()
-        Using d As New Dialogs(path)
-            H2Edit.MapSc.butOpen.PerformClick()
-        End Using
-        H2Edit.TagsSc.Show()
-        H2Edit.MetaEditorsSc.Show()
+        OpenMap(path)
         For Each c As TreeNode In H2Edit.TagsSc.treTagInfo.Nodes
             For Each n As TreeNode In c.Nodes
                 If n.Text = tagPath Then H2Edit.TagsSc.treTagInfo.SelectedNode = n
             Next
         Next
-        H2Edit.MainSc.LoadRawData()
     End Sub
 
     Private Shared Sub Click(b As Button, ParamArray answers() As Object)

@@ -19,8 +19,7 @@ Public Class H2EditTaltanoTests
     Private Shared Function MakePatch(original As String, modded As String) As String
         Dim patch = Path.Combine(Path.GetDirectoryName(original), "test.taltano")
         Dim f = H2Edit.MakeTALTANOPatchSc
-        H2Edit.MainSc.Show()
-        H2Edit.MapSc.Show()
+        ShowProgram()
         Using d As New Dialogs(original, modded, patch)
             H2Edit.MapSc.butMakeTALTANO.PerformClick()
             f.butOriginalMap.PerformClick()
@@ -87,8 +86,9 @@ Public Class H2EditTaltanoTests
         Dim second = WriteMeta(Path.Combine(batch, "b.meta"), "bitm", "textures\b")
         WriteMeta(Path.Combine(batch, "sub", "a2.meta"), "weap", "objects\weapons\a")
         WriteMeta(Path.Combine(batch, "sub", "c.meta"), "bitm", "objects\weapons\a")
+        ShowProgram()
+        H2Edit.MainSc.mnuToolsRebuild.PerformClick()
         Dim f = H2Edit.RebuildSc
-        f.Show()
         Using d As New Dialogs(map, batch, first, second, Path.Combine(batch, "rebuilt.map"))
             f.butSelectMapRebuild.PerformClick()
             Assert.Equal({"Halo 2(xbox)", "Rebuild Map - testmap - Version: 8 - Rebuild Version: 8"}, {f.cmbMapVersion.Text, f.Text})
