@@ -245,21 +245,4 @@ Public Class H2EditMapTests
         MainSc.mnuWindowsTags.PerformClick()
         Assert.True(TagsSc.Visible)
     End Sub
-
-    <Fact>
-    Public Sub BlankSpaceInjectMovesTheHexOffsetsPastTheStart()
-        Dim meta = IO.Path.Combine(TestMap.NewFolder(), "a.meta")
-        File.WriteAllBytes(meta, New Byte(&H3F) {})
-        File.WriteAllText(meta & ".xml", "<Data><Reflexive><a>0x10</a><b>0x30</b></Reflexive><Dependency><a>0x8</a></Dependency><LoneID><a>0x1F</a></LoneID></Data>")
-        MainSc.mnuToolsBlankSpaceInject.PerformClick()
-        Using d As New Dialogs(meta)
-            BlankSpaceInjectSc.butSelectMeta.PerformClick()
-            BlankSpaceInjectSc.txtStartOffset.Text = "10"
-            BlankSpaceInjectSc.txtNumOfBytes.Text = "16"
-            BlankSpaceInjectSc.butInjectSpace.PerformClick()
-        End Using
-        Assert.Equal(&H50, New FileInfo(meta).Length)
-        Dim offsets = XDocument.Load(meta & ".xml").Root.Descendants().Where(Function(x) Not x.HasElements).Select(Function(x) x.Value)
-        Assert.Equal({"0x20", "0x40", "0x8", "0x2F"}, offsets)
-    End Sub
 End Class

@@ -150,8 +150,8 @@ Public Class H2EditMetaTests
     <Fact>
     Public Sub HexUtilitiesSwapConvertAndApplyTheMapsMagic()
         OpenAndSelect(2)
+        H2Edit.MainSc.mnuToolsHexUtilities.PerformClick()
         Dim f = H2Edit.HexUtilitiesSc
-        f.Show()
         Dim run = Function(b As Button, text As String) As String
                       f.txtHex.Text = text : b.PerformClick() : Return f.txtHex.Text
                   End Function
@@ -170,8 +170,8 @@ Public Class H2EditMetaTests
     Public Sub BlankSpaceInsertGrowsAnExtractedMetaAndShiftsItsXml()
         OpenAndSelect(2)
         Dim file = Extract()
+        H2Edit.MainSc.mnuToolsBlankSpaceInject.PerformClick()
         Dim f = H2Edit.BlankSpaceInjectSc
-        f.Show()
         Using d As New Dialogs(file)
             f.butSelectMeta.PerformClick()
             f.txtStartOffset.Text = "14" : f.txtNumOfBytes.Text = "16"
