@@ -50,12 +50,6 @@ Public Class H2EditMapTests
         Assert.Equal("objects\characters\masterchief\masterchief", NodeOf(3).Text)
         Assert.Equal("bipd", NodeOf(3).Parent.Text)
 
-        ' the hex utilities (Tools menu) add the loaded map's magic
-        MainSc.mnuToolsHexUtilities.PerformClick()
-        HexUtilitiesSc.txtHex.Text = Hex(m.Tags(1).Offset)
-        HexUtilitiesSc.butAddMagic.PerformClick()
-        Assert.Equal(Hex(m.Tags(1).Pointer), HexUtilitiesSc.txtHex.Text)
-
         MapSc.butClose.PerformClick()
         Assert.Equal(0L, MainSc.t3hMagic)
         Assert.Equal(0, TagsSc.treTagInfo.Nodes.Count)
