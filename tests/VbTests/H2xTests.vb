@@ -62,8 +62,8 @@ Public Class H2xTests
         For i = 0 To 9 : md.SetSingle(48 + i * 4, If(i < 6, If(i Mod 2 = 0, -1, 1), i Mod 2)) : Next
         md.SetInt16(88, 1).SetInt32(100, md.Pointer + 104).SetInt16(104, 2)
         For i = 110 To 116 Step 2 : md.SetInt16(i, 1) : Next
-        jm.SetInt16(176, 2).SetInt32(180, jm.Pointer + 184)
-        bm.SetInt16(72, 2).SetInt32(76, bm.Pointer + 80)
+        jm.SetInt16(172, 2).SetInt32(176, jm.Pointer + 184)
+        bm.SetInt16(68, 2).SetInt32(72, bm.Pointer + 80)
         For p = 0 To 1
             md.SetInt16(124 + p * 92, 4).SetInt32(176 + p * 92, AddRaw(m, ModeRaw(If(p = 0, Short.MinValue, Short.MaxValue)))).SetInt32(180 + p * 92, 284)
         Next
