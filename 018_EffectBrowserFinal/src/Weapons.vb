@@ -321,7 +321,7 @@ Public Class Weapons
 
         Weapon_Pics_2.Show()
         ' All six boxes of Weapon_Pics_2 are set on every click, for the same reason as the
-        ' fourteen boxes of Weapon_Pics above. A seventh box would need a Hide line in all six of
+        ' fifteen boxes of Weapon_Pics above. A seventh box would need a Hide line in all six of
         ' these handlers.
         Weapon_Pics_2.PictureBox1.Show()
         Weapon_Pics_2.PictureBox2.Hide()
