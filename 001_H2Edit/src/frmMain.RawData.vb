@@ -297,7 +297,7 @@ Partial Public Class frmMain
     Public Sub LoadPluginUI()
         Dim pnl As Panel = MetaEditorsSc.pnlTagEditor
         pnl.Controls.Clear()
-        Dim pluginFile As String = Path.Combine(Path.Combine(Application.StartupPath, "plugins"), Map.tag(curPosition).tagClass & ".txt")
+        Dim pluginFile As String = Path.Combine(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "plugins"), Map.tag(curPosition).tagClass & ".txt")
         PluginLoaded = IO.File.Exists(pluginFile)
         If Not PluginLoaded Then
             pnl.Controls.Add(New Label With {.Text = "There is no plugin available for this tag", .AutoSize = True})

@@ -173,8 +173,8 @@ Public Class H2EditRawDataTests
         Dim t = m.Add("wtst", "test\plugin", 48)
         t.SetSingle(0, 2.5F).SetInt32(4, 77).SetBytes(8, Text.Encoding.ASCII.GetBytes("abc")).SetInt32(16, g.Id)
         t.SetBytes(20, New Byte() {&H40}).SetInt32(24, 2).SetInt32(28, t.Pointer + 32).SetInt16(32, 5).SetInt16(40, 6)
-        ' The program reads plugins\<class>.txt next to the running exe (here the test host).
-        Dim plugins = IO.Path.Combine(Application.StartupPath, "plugins")
+        ' The program reads plugins\<class>.txt in its own folder (here the test output).
+        Dim plugins = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "plugins")
         Dim made = Not Directory.Exists(plugins)
         Directory.CreateDirectory(plugins)
         Dim file = IO.Path.Combine(plugins, "wtst.txt")
