@@ -10,7 +10,7 @@ Public Class H2EditMapTests
     Private Shared Function SampleMap() As TestMap
         Dim m As New TestMap()
         m.Add("matg", "globals\globals", 32)
-        m.Add("scnr", "scenarios\multi\test\test", 64)
+        m.Add("scnr", "scenarios\multi\test\test", 360)
         m.Add("bipd", "objects\characters\masterchief\masterchief", 48)
         m.Add("weap", "objects\weapons\rifle\battle_rifle\battle_rifle", 16)
         Return m
@@ -97,7 +97,7 @@ Public Class H2EditMapTests
         Assert.False(TagsSc.lblPrevTag.Enabled)
         TagsSc.treTagInfo.SelectedNode = NodeOf(2)
         Assert.Equal("2", TagsSc.lblTagNumber.Text)
-        Assert.Equal("64", TagsSc.lblMetaSize.Text)
+        Assert.Equal("360", TagsSc.lblMetaSize.Text)
         Assert.Equal(Hex(m.Tags(1).Id), TagsSc.txtIdentifier.Text)
         Assert.Equal(Hex(m.Tags(1).Offset), TagsSc.txtTagOffset.Text)
         Assert.Equal("scnr", TagsSc.cmbTagClass.Text)
