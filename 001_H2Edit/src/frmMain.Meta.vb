@@ -187,11 +187,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Function MetaRead(ByVal Index As Integer) As Byte()
-        Dim fs As New FileStream(Map.mapSelection, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
-        Dim reader As New BinaryReader(fs)
-        reader.BaseStream.Position = Map.tag(Index).metaOffset
-        MetaRead = reader.ReadBytes(Map.tag(Index).metaSize)
-        reader.Close()
+        Return ReadRaw(Map.mapSelection, Map.tag(Index).metaOffset, Map.tag(Index).metaSize)
     End Function
 
     ''' <summary>

@@ -5,15 +5,11 @@ Partial Public Class frmMain
     Const TALTANOHeaderSize As Integer = 60
 
     Public Sub LoadTALTANOPatcher()
-        ApplyTALTANOPatchSc.MdiParent = Me
-        ApplyTALTANOPatchSc.Show()
-        ApplyTALTANOPatchSc.Focus()
+        ShowChild(ApplyTALTANOPatchSc)
     End Sub
 
     Public Sub LoadTALTANOMaker()
-        MakeTALTANOPatchSc.MdiParent = Me
-        MakeTALTANOPatchSc.Show()
-        MakeTALTANOPatchSc.Focus()
+        ShowChild(MakeTALTANOPatchSc)
     End Sub
 
     Public Sub MakeTALTANO()
