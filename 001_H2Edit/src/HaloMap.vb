@@ -224,7 +224,6 @@ Public Class HaloMap
                     reader.BaseStream.Position = indexOffset + (loop1 - 1) * 32 + 24
                     tag(loop1).external = IIf(reader.ReadInt32 = 1, True, False)
                     reader.BaseStream.Position = indexOffset + (loop1 - 1) * 32
-                    MsgBox(reader.BaseStream.Position)
 
                     tag(loop1).tagClass = StrReverse(Chr(reader.ReadByte) & Chr(reader.ReadByte) & Chr(reader.ReadByte) & Chr(reader.ReadByte))
                     tag(loop1).tagClass2 = StrReverse(Chr(reader.ReadByte) & Chr(reader.ReadByte) & Chr(reader.ReadByte) & Chr(reader.ReadByte))
@@ -254,7 +253,6 @@ Public Class HaloMap
                     Next
                 Next
 
-                MsgBox(tag(1).filePathOffset)
 
                 ReDim ExistingTags(0)
                 For loop1 = 1 To tagCount
