@@ -20,7 +20,6 @@ Public Class EffectBrowser
     ''' </summary>
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Form2.Show()
-        Form2.PictureBox10.Hide()
         Form2.PictureBox1.Show()
         Form2.PictureBox2.Hide()
         Form2.PictureBox3.Hide()
@@ -51,7 +50,6 @@ Public Class EffectBrowser
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         Form2.Show()
-        Form2.PictureBox10.Hide()
         Form2.PictureBox2.Show()
         Form2.PictureBox3.Hide()
         Form2.PictureBox4.Hide()
@@ -65,7 +63,6 @@ Public Class EffectBrowser
 
     Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
         Form2.Show()
-        Form2.PictureBox10.Hide()
         Form2.PictureBox3.Show()
         Form2.PictureBox4.Hide()
         Form2.PictureBox5.Hide()
@@ -79,7 +76,6 @@ Public Class EffectBrowser
 
     Private Sub LinkLabel4_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked
         Form2.Show()
-        Form2.PictureBox10.Hide()
         Form2.PictureBox4.Show()
         Form2.PictureBox5.Hide()
         Form2.PictureBox7.Hide()
@@ -93,7 +89,6 @@ Public Class EffectBrowser
 
     Private Sub LinkLabel5_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel5.LinkClicked
         Form2.Show()
-        Form2.PictureBox10.Hide()
         Form2.PictureBox5.Show()
         Form2.PictureBox7.Hide()
         Form2.PictureBox8.Hide()
@@ -108,7 +103,6 @@ Public Class EffectBrowser
 
     Private Sub LinkLabel6_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel6.LinkClicked
         Form2.Show()
-        Form2.PictureBox10.Hide()
         Form2.PictureBox7.Hide()
         Form2.PictureBox8.Hide()
         Form2.PictureBox9.Hide()
@@ -122,8 +116,7 @@ Public Class EffectBrowser
 
     Private Sub LinkLabel7_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel7.LinkClicked
         Form2.Show()
-        Form2.PictureBox10.Show()
-        Form2.PictureBox3.Hide()
+        Form2.PictureBox3.Show()
         Form2.PictureBox5.Hide()
         Form2.PictureBox7.Hide()
         Form2.PictureBox8.Hide()
@@ -137,7 +130,6 @@ Public Class EffectBrowser
 
     Private Sub LinkLabel8_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel8.LinkClicked
         Form2.Show()
-        Form2.PictureBox10.Hide()
         Form2.PictureBox7.Show()
         Form2.PictureBox3.Hide()
         Form2.PictureBox5.Hide()
@@ -152,7 +144,6 @@ Public Class EffectBrowser
 
     Private Sub LinkLabel9_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel9.LinkClicked
         Form2.Show()
-        Form2.PictureBox10.Hide()
         Form2.PictureBox8.Show()
         Form2.PictureBox9.Hide()
         Form2.PictureBox6.Hide()
@@ -166,7 +157,6 @@ Public Class EffectBrowser
 
     Private Sub LinkLabel10_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel10.LinkClicked
         Form2.Show()
-        Form2.PictureBox10.Hide()
         Form2.PictureBox9.Show()
         Form2.PictureBox6.Hide()
         Form2.PictureBox4.Hide()

@@ -34,7 +34,6 @@ Partial Class Weapon_Pics
         Me.PictureBox12 = New System.Windows.Forms.PictureBox
         Me.PictureBox13 = New System.Windows.Forms.PictureBox
         Me.PictureBox14 = New System.Windows.Forms.PictureBox
-        Me.PictureBox15 = New System.Windows.Forms.PictureBox
         Me.SuspendLayout()
         '
         'PictureBox1
@@ -149,18 +148,9 @@ Partial Class Weapon_Pics
         Me.PictureBox14.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
         Me.PictureBox14.Visible = False
         '
-        'PictureBox15
-        '
-        Me.PictureBox15.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.PictureBox15.Image = CType(resources.GetObject("PictureBox15.Image"), System.Drawing.Image)
-        Me.PictureBox15.Name = "PictureBox15"
-        Me.PictureBox15.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
-        Me.PictureBox15.Visible = False
-        '
         'Weapon_Pics
         '
         Me.ClientSize = New System.Drawing.Size(447, 384)
-        Me.Controls.Add(Me.PictureBox15)
         Me.Controls.Add(Me.PictureBox14)
         Me.Controls.Add(Me.PictureBox13)
         Me.Controls.Add(Me.PictureBox12)
@@ -194,5 +184,4 @@ Partial Class Weapon_Pics
     Friend WithEvents PictureBox12 As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox13 As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox14 As System.Windows.Forms.PictureBox
-    Friend WithEvents PictureBox15 As System.Windows.Forms.PictureBox
 End Class

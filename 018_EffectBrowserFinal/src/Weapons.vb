@@ -9,7 +9,7 @@ Public Class Weapons
 
     ''' <summary>
     ''' LinkLabel1 to LinkLabel14 each show the PictureBox with the same number on Weapon_Pics and
-    ''' hide the other fourteen. Every click goes to the same Weapon_Pics, so whatever the last
+    ''' hide the other thirteen. Every click goes to the same Weapon_Pics, so whatever the last
     ''' click left visible is still there. Hiding every other box, not only the one shown before, is
     ''' what keeps exactly one preview on screen.
     ''' </summary>
@@ -18,7 +18,7 @@ Public Class Weapons
         ' The window is shown on every click, even when it is already open, so no handler depends
         ' on it having been shown before.
         Weapon_Pics.Show()
-        ' Each of PictureBox1 to PictureBox15 gets its own Show or Hide call. A box added to
+        ' Each of PictureBox1 to PictureBox14 gets its own Show or Hide call. A box added to
         ' Weapon_Pics needs a Hide line in every one of these handlers, or it stays visible once
         ' any link has shown it.
         Weapon_Pics.PictureBox1.Show()
@@ -35,7 +35,6 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
-        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -56,7 +55,6 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
-        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -77,7 +75,6 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
-        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -98,7 +95,6 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
-        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -119,7 +115,6 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
-        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -140,7 +135,6 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
-        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -161,7 +155,6 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
-        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -182,7 +175,6 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
-        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -203,7 +195,6 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
-        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -224,7 +215,6 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
-        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -245,7 +235,6 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
-        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -266,7 +255,6 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Show()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
-        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -287,7 +275,6 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Show()
         Weapon_Pics.PictureBox14.Hide()
-        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -308,7 +295,6 @@ Public Class Weapons
         Weapon_Pics.PictureBox12.Hide()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Show()
-        Weapon_Pics.PictureBox15.Hide()
 
     End Sub
 
@@ -321,7 +307,7 @@ Public Class Weapons
 
         Weapon_Pics_2.Show()
         ' All six boxes of Weapon_Pics_2 are set on every click, for the same reason as the
-        ' fifteen boxes of Weapon_Pics above. A seventh box would need a Hide line in all six of
+        ' fourteen boxes of Weapon_Pics above. A seventh box would need a Hide line in all six of
         ' these handlers.
         Weapon_Pics_2.PictureBox1.Show()
         Weapon_Pics_2.PictureBox2.Hide()
@@ -409,10 +395,9 @@ Public Class Weapons
         Weapon_Pics.PictureBox9.Hide()
         Weapon_Pics.PictureBox10.Hide()
         Weapon_Pics.PictureBox11.Hide()
-        Weapon_Pics.PictureBox12.Hide()
+        Weapon_Pics.PictureBox12.Show()
         Weapon_Pics.PictureBox13.Hide()
         Weapon_Pics.PictureBox14.Hide()
-        Weapon_Pics.PictureBox15.Show()
 
     End Sub
 

@@ -58,7 +58,7 @@ Public Class EffectBrowserFinalTests
     <Fact>
     Public Sub ExplosionLinksShowForm2Pictures()
         Links(EB.Forms.EffectBrowser, 1, 6, EB.Forms.Form2, 1)
-        Links(EB.Forms.EffectBrowser, 7, 7, EB.Forms.Form2, 10)
+        Links(EB.Forms.EffectBrowser, 7, 7, EB.Forms.Form2, 3)
         Links(EB.Forms.EffectBrowser, 8, 10, EB.Forms.Form2, 7)
     End Sub
 
@@ -118,7 +118,8 @@ Public Class EffectBrowserFinalTests
     <Fact>
     Public Sub WeaponLinksShowTheirPictures()
         Dim f = Open(EB.Forms.PrtControl.Button11, EB.Forms.Weapons)
-        Links(f, 1, 15, EB.Forms.Weapon_Pics, 1)
+        Links(f, 1, 14, EB.Forms.Weapon_Pics, 1)
+        Links(f, 15, 15, EB.Forms.Weapon_Pics, 12)
         Links(f, 16, 21, EB.Forms.Weapon_Pics_2, 1)
     End Sub
 End Class
