@@ -26,9 +26,11 @@ Public Class frmApplyTALTANO
     End Sub
 
     Private Sub butApplyPatch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butApplyPatch.Click
-        ' This only checks that both boxes are filled; neither file is opened or validated here.
+        ' Both boxes must be filled and the patch's tag, read when it was chosen, a known TALTANO version.
         If txtOriginalMap.Text = "" Or txtTALTANOPatch.Text = "" Then
             MsgBox("You must fill all the fields before making a patch", MsgBoxStyle.Information, "Apply TALTANO Patch")
+        ElseIf lblPatchVersion.Text = "" Then
+            MsgBox("The chosen patch is not a TALTANO patch", MsgBoxStyle.Information, "Apply TALTANO Patch")
         Else
             MainSc.ApplyTALTANO()
         End If

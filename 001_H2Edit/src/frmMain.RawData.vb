@@ -41,6 +41,10 @@ Partial Public Class frmMain
         MetaEditorsSc.pbxBitmPreview.Image = Nothing
         rawFile = ""
         soundFile = New String() {}
+        SoundChunk = -1
+        MetaEditorsSc.lblSoundOffset.Text = ""
+        MetaEditorsSc.lblSoundSize.Text = ""
+        MetaEditorsSc.lblSoundMap.Text = ""
         pluginPosition.Clear()
         Dim fs As New FileStream(Map.mapSelection, FileMode.Open, FileAccess.Read)
         Dim reader As New BinaryReader(fs)
@@ -209,7 +213,7 @@ Partial Public Class frmMain
     End Sub
 
     Public Sub SaveSoundChunk()
-        If SoundChunk >= soundFile.Length OrElse Not RawFound(soundFile(SoundChunk)) Then Exit Sub
+        If SoundChunk < 0 OrElse SoundChunk >= soundFile.Length OrElse Not RawFound(soundFile(SoundChunk)) Then Exit Sub
         SaveSoundData(ReadRaw(soundFile(SoundChunk), soundOffset(SoundChunk), soundSize(SoundChunk)))
     End Sub
 

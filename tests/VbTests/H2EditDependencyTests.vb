@@ -42,6 +42,9 @@ Public Class H2EditDependencyTests
         Assert.Equal({"bitm - textures\b"}, Listed(f.radDependencies))
         Assert.True(f.cmbSwapTagClass.Visible)
         Assert.Equal({"bitm", "weap"}, f.cmbSwapTagClass.Items.Cast(Of String)())
+        ' Another tag chosen in the tree reads the list again for it.
+        SelectTag(3)
+        Assert.Equal(0, f.lstDependancyInfo.Items.Count)
     End Sub
 
     ' A dependency takes a new class and ID; a lone ID only a new ID.

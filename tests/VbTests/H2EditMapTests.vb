@@ -49,11 +49,13 @@ Public Class H2EditMapTests
         Assert.All(classes, Sub(n) Assert.True(Val(n.Tag) < 1))
         Assert.Equal("objects\characters\masterchief\masterchief", NodeOf(3).Text)
         Assert.Equal("bipd", NodeOf(3).Parent.Text)
+        TagsSc.treTagInfo.SelectedNode = NodeOf(3)
 
         MapSc.butClose.PerformClick()
         Assert.Equal(0L, MainSc.t3hMagic)
         Assert.Equal(0, TagsSc.treTagInfo.Nodes.Count)
         Assert.Equal("", MapSc.lblInternalName.Text)
+        Assert.Equal({"", "", "", "", "", "", ""}, {TagsSc.lblTagNumber.Text, TagsSc.lblMetaSize.Text, TagsSc.txtIdentifier.Text, TagsSc.txtTagOffset.Text, TagsSc.cmbTagClass.Text, TagsSc.txtFilePath.Text, MetaEditorsSc.rtbHex.Text})
         Assert.True(MapSc.butOpen.Visible)
         Assert.False(MapSc.butClose.Visible)
     End Sub
@@ -213,7 +215,7 @@ Public Class H2EditMapTests
         Dim plain = H1Map()
         Dim path = IO.Path.Combine(TestMap.NewFolder(), "h1.map")
         File.WriteAllBytes(path, Compressed(plain))
-        Assert.Contains(Open(path), Function(t) t.StartsWith("This Halo 1 xbox map is compressed"))
+        Assert.StartsWith("This Halo 1 xbox map is compressed", Open(path).Single())
         Assert.Equal(plain, File.ReadAllBytes(path))
         Assert.False(MainSc.reloaded)
         Assert.Equal("h1test", MapSc.lblInternalName.Text)

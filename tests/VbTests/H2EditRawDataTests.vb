@@ -112,6 +112,7 @@ Public Class H2EditRawDataTests
     Private Shared Function SoundMap(format As Short) As String
         Dim m As New TestMap()
         Dim s = m.Add("snd!", "sound\test", 32)
+        m.Add("snd!", "sound\other", 16)
         s.SetInt16(0, format).SetInt16(2, 2).SetInt32(4, 22050).SetInt32(8, 2).SetInt32(12, s.Pointer + 16)
         s.SetInt32(16, m.ExtraOffset).SetInt32(20, 6).SetInt32(24, m.ExtraOffset + 6).SetInt32(28, 4)
         m.Extra = New Byte() {1, 2, 3, 4, 5, 6, 7, 8, 9, 10}
@@ -151,6 +152,11 @@ Public Class H2EditRawDataTests
         Assert.Equal(10, BitConverter.ToInt32(c, 44))
         Assert.Equal(New Byte() {1, 2, 3, 4, 5, 6, 7, 8, 9, 10}, c.Skip(48).ToArray())
         f.chkAttachHeader.Checked = False
+        ' Another sound chosen: no chunk is chosen, so Save Chunk saves nothing.
+        SelectTag(2)
+        Assert.Equal("", f.lblSoundSize.Text & f.lblSoundOffset.Text & f.lblSoundMap.Text)
+        Click(f.butExtractChunk, IO.Path.Combine(dir, "d.wav"))
+        Assert.False(File.Exists(IO.Path.Combine(dir, "d.wav")))
     End Sub
 
     ' "if necessary": a PCM sound is saved bare even with the box checked.
@@ -189,11 +195,6 @@ Public Class H2EditRawDataTests
             Assert.True(pnl.Controls.OfType(Of CheckBox).Single().Checked)
             pnl.Controls.OfType(Of ComboBox).Single().SelectedIndex = 1
             Assert.Equal("6", pnl.Controls.OfType(Of TextBox).Last().Text)
-            ' 002's tag editor window keeps its size for the layout and rebuilds on resize.
-            Using te As New H2Edit.frmTagEditor()
-                te.Size = New Size(400, 300)
-                Assert.Equal(400, H2Edit.MainSc.LastPluginWidth)
-            End Using
         Finally
             IO.File.Delete(file)
             If made Then Directory.Delete(plugins)

@@ -53,7 +53,19 @@ Public Class H2EditTaltanoTests
         Dim original = TwoMaps(modded)
         Dim patch = MakePatch(original, modded)
         Dim patchBytes = File.ReadAllBytes(patch)
+        Dim originalBytes = File.ReadAllBytes(original)
         Dim f = H2Edit.ApplyTALTANOPatchSc
+        ' A file that isn't a TALTANO patch is refused and the map left as it was.
+        Dim notPatch = Path.Combine(Path.GetDirectoryName(original), "notes.taltano")
+        File.WriteAllText(notPatch, "These are notes, not a patch of any kind.")
+        Using d As New Dialogs(notPatch, original)
+            H2Edit.MapSc.butApplyTALTANO.PerformClick()
+            f.butTALTANOPatch.PerformClick()
+            f.butOriginalMap.PerformClick()
+            f.butApplyPatch.PerformClick()
+            Assert.Equal({"The chosen patch is not a TALTANO patch"}, d.Shown)
+        End Using
+        Assert.Equal(originalBytes, File.ReadAllBytes(original))
         Using d As New Dialogs(patch, original)
             H2Edit.MapSc.butApplyTALTANO.PerformClick()
             f.butTALTANOPatch.PerformClick()
@@ -63,7 +75,7 @@ Public Class H2EditTaltanoTests
         End Using
         Assert.Equal(File.ReadAllBytes(modded), File.ReadAllBytes(original))
         Assert.Equal(patchBytes, File.ReadAllBytes(patch))
-        Assert.Equal({"modded.map", "original.map", "test.taltano"}, Directory.GetFiles(Path.GetDirectoryName(original)).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(p) p))
+        Assert.Equal({"modded.map", "notes.taltano", "original.map", "test.taltano"}, Directory.GetFiles(Path.GetDirectoryName(original)).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(p) p))
         H2Edit.MainSc.Hide()
     End Sub
 
