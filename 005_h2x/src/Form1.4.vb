@@ -40,6 +40,7 @@ Partial Public Class Form1
                         ShowIt(True)
                         If my.TagType(map.SelectedTag) = "bitm" Then Call BitmData(my.Offset(map.SelectedTag), my.Size(map.SelectedTag))
                     End If
+                    If prog.ShowItems = True Then Call it_Click(it, EventArgs.Empty)
                     If pluginpanel.Visible = True Then
                         ' ReDim without Preserve clears the reflexive positions before each plugin
                         ' load.

@@ -199,6 +199,11 @@ Public Class H2xTests
             Swap(f, "two")
             Assert.Equal({"2 - two - 24"}, Rows(f))
             Assert.Equal(&H3000002, TestMap.ReadInt32(path, obj.Offset + 24))
+            ' The Items view follows the chosen tag.
+            SelectTag(f, "weap", "w1")
+            Assert.Empty(Rows(f))
+            SelectTag(f, "hlmt", "obj\x")
+            Assert.Equal({"2 - two - 24"}, Rows(f))
             Swap(f, "Nulled Out")
             Assert.Equal(0, TestMap.ReadInt32(path, obj.Offset + 24))
         End Using
