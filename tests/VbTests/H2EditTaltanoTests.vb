@@ -47,6 +47,18 @@ Public Class H2EditTaltanoTests
         H2Edit.MainSc.Hide()
     End Sub
 
+    ' Apply TALTANO Patch as a user fills it in: the patch, the map, then Apply; returns the messages shown.
+    Private Shared Function Apply(patch As String, original As String) As String()
+        Dim f = H2Edit.ApplyTALTANOPatchSc
+        Using d As New Dialogs(patch, original)
+            H2Edit.MapSc.butApplyTALTANO.PerformClick()
+            f.butTALTANOPatch.PerformClick()
+            f.butOriginalMap.PerformClick()
+            f.butApplyPatch.PerformClick()
+            Return d.Shown.ToArray()
+        End Using
+    End Function
+
     <Fact>
     Public Sub AppliesAPatchToTheOriginalMap()
         Dim modded As String = Nothing
@@ -54,25 +66,12 @@ Public Class H2EditTaltanoTests
         Dim patch = MakePatch(original, modded)
         Dim patchBytes = File.ReadAllBytes(patch)
         Dim originalBytes = File.ReadAllBytes(original)
-        Dim f = H2Edit.ApplyTALTANOPatchSc
         ' A file that isn't a TALTANO patch is refused and the map left as it was.
         Dim notPatch = Path.Combine(Path.GetDirectoryName(original), "notes.taltano")
         File.WriteAllText(notPatch, "These are notes, not a patch of any kind.")
-        Using d As New Dialogs(notPatch, original)
-            H2Edit.MapSc.butApplyTALTANO.PerformClick()
-            f.butTALTANOPatch.PerformClick()
-            f.butOriginalMap.PerformClick()
-            f.butApplyPatch.PerformClick()
-            Assert.Equal({"The chosen patch is not a TALTANO patch"}, d.Shown)
-        End Using
+        Assert.Equal({"The chosen patch is not a TALTANO patch"}, Apply(notPatch, original))
         Assert.Equal(originalBytes, File.ReadAllBytes(original))
-        Using d As New Dialogs(patch, original)
-            H2Edit.MapSc.butApplyTALTANO.PerformClick()
-            f.butTALTANOPatch.PerformClick()
-            f.butOriginalMap.PerformClick()
-            f.butApplyPatch.PerformClick()
-            Assert.Equal({"The patch has been applied"}, d.Shown)
-        End Using
+        Assert.Equal({"The patch has been applied"}, Apply(patch, original))
         Assert.Equal(File.ReadAllBytes(modded), File.ReadAllBytes(original))
         Assert.Equal(patchBytes, File.ReadAllBytes(patch))
         Assert.Equal({"modded.map", "notes.taltano", "original.map", "test.taltano"}, Directory.GetFiles(Path.GetDirectoryName(original)).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(p) p))
