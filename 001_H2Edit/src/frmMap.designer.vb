@@ -318,7 +318,7 @@ Partial Class frmMap
         '
         Me.lblInternalNameInfo.Location = New System.Drawing.Point(8, 16)
         Me.lblInternalNameInfo.Name = "lblInternalNameInfo"
-        Me.lblInternalNameInfo.Size = New System.Drawing.Size(84, 12)
+        Me.lblInternalNameInfo.Size = New System.Drawing.Size(84, 16)
         Me.lblInternalNameInfo.TabIndex = 22
         Me.lblInternalNameInfo.Text = "Internal Name:"
         '

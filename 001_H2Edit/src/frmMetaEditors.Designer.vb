@@ -873,6 +873,7 @@
         'frmMetaEditors
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.AutoScale = False
         Me.ClientSize = New System.Drawing.Size(648, 574)
         Me.Controls.Add(Me.stbStatus)
         Me.Controls.Add(Me.tabEditors)

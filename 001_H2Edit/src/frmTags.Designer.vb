@@ -165,7 +165,7 @@ Partial Class frmTags
         '
         Me.Label6.Location = New System.Drawing.Point(8, 56)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(56, 12)
+        Me.Label6.Size = New System.Drawing.Size(56, 14)
         Me.Label6.TabIndex = 41
         Me.Label6.Text = "Identifier:"
         '
@@ -225,7 +225,7 @@ Partial Class frmTags
         '
         Me.lblOffsetInfo.Location = New System.Drawing.Point(8, 80)
         Me.lblOffsetInfo.Name = "lblOffsetInfo"
-        Me.lblOffsetInfo.Size = New System.Drawing.Size(72, 12)
+        Me.lblOffsetInfo.Size = New System.Drawing.Size(72, 14)
         Me.lblOffsetInfo.TabIndex = 30
         Me.lblOffsetInfo.Text = "Meta Offset:"
         '
@@ -233,7 +233,7 @@ Partial Class frmTags
         '
         Me.lblFilePathInfo.Location = New System.Drawing.Point(8, 128)
         Me.lblFilePathInfo.Name = "lblFilePathInfo"
-        Me.lblFilePathInfo.Size = New System.Drawing.Size(56, 12)
+        Me.lblFilePathInfo.Size = New System.Drawing.Size(56, 14)
         Me.lblFilePathInfo.TabIndex = 28
         Me.lblFilePathInfo.Text = "File Path:"
         '

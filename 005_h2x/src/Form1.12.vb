@@ -163,7 +163,7 @@ Partial Public Class Form1
 
             AIData.Clonebutton(i) = New Button
             AIData.Clonebutton(i).Text = "Clone"
-            AIData.Clonebutton(i).Size = New Size(60, 20) ' Use your own size
+            AIData.Clonebutton(i).Size = New Size(60, 22) ' Use your own size
             AIData.Clonebutton(i).Location = New Point(286, 10 + (row * 22))
             AIData.Clonebutton(i).FlatStyle = FlatStyle.Flat
             scnrpanel.Controls.Add(AIData.Clonebutton(i))

@@ -304,7 +304,7 @@ Partial Public Class Form1
         Me.Button1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Button1.Location = New System.Drawing.Point(2, 200)
         Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(80, 20)
+        Me.Button1.Size = New System.Drawing.Size(80, 22)
         Me.Button1.TabIndex = 3
         Me.Button1.Text = "Save Meta"
         '
@@ -314,7 +314,7 @@ Partial Public Class Form1
         Me.Button2.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Button2.Location = New System.Drawing.Point(86, 200)
         Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(72, 20)
+        Me.Button2.Size = New System.Drawing.Size(72, 22)
         Me.Button2.TabIndex = 4
         Me.Button2.Text = "Inject Meta"
         '
@@ -486,7 +486,7 @@ Partial Public Class Form1
         Me.Button5.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Button5.Location = New System.Drawing.Point(4, 6)
         Me.Button5.Name = "Button5"
-        Me.Button5.Size = New System.Drawing.Size(78, 20)
+        Me.Button5.Size = New System.Drawing.Size(78, 22)
         Me.Button5.TabIndex = 28
         Me.Button5.Text = "View"
         '
@@ -496,7 +496,7 @@ Partial Public Class Form1
         Me.Button3.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Button3.Location = New System.Drawing.Point(256, 6)
         Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(76, 20)
+        Me.Button3.Size = New System.Drawing.Size(76, 22)
         Me.Button3.TabIndex = 27
         Me.Button3.Text = "Export"
         '
@@ -538,7 +538,7 @@ Partial Public Class Form1
         Me.rawdata.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.rawdata.Location = New System.Drawing.Point(32, 364)
         Me.rawdata.Name = "rawdata"
-        Me.rawdata.Size = New System.Drawing.Size(96, 20)
+        Me.rawdata.Size = New System.Drawing.Size(96, 22)
         Me.rawdata.TabIndex = 32
         Me.rawdata.Text = "Raw Data Editor"
         '
@@ -548,7 +548,7 @@ Partial Public Class Form1
         Me.pluginbutton.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.pluginbutton.Location = New System.Drawing.Point(32, 340)
         Me.pluginbutton.Name = "pluginbutton"
-        Me.pluginbutton.Size = New System.Drawing.Size(96, 20)
+        Me.pluginbutton.Size = New System.Drawing.Size(96, 22)
         Me.pluginbutton.TabIndex = 33
         Me.pluginbutton.Text = "Meta Editor"
         '
