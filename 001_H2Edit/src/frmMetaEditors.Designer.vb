@@ -872,8 +872,8 @@
         '
         'frmMetaEditors
         '
-        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.AutoScale = False
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(5.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(648, 574)
         Me.Controls.Add(Me.stbStatus)
         Me.Controls.Add(Me.tabEditors)
