@@ -55,6 +55,13 @@ Public Class Dialogs
                 Dim owner = Field(f, "owner")
                 Dim a = NextAnswer()
                 If TypeOf owner Is FileDialog AndAlso TypeOf a Is String Then
+                    ' Looks in the file's folder first: Mono refuses the name while the dialog shows a
+                    ' folder that no longer exists (a last folder kept from another run, or no Desktop).
+                    Dim folder = IO.Path.GetDirectoryName(CStr(a))
+                    If IO.Directory.Exists(folder) Then
+                        Dim view = Field(owner, "mwfFileView")
+                        view.GetType().GetMethod("ChangeDirectory", {GetType(Object), GetType(String)}).Invoke(view, {Nothing, folder})
+                    End If
                     CType(Field(owner, "fileNameComboBox"), ComboBox).Text = CStr(a)
                     CType(Field(owner, "openSaveButton"), Button).PerformClick()
                 ElseIf TypeOf owner Is FolderBrowserDialog AndAlso TypeOf a Is String Then
