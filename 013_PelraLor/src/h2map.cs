@@ -41,6 +41,8 @@ namespace PelraLor
             public void LoadH2Map()
             {
                 BinaryReader reader = new BinaryReader(new FileStream(MapLocation, FileMode.Open, FileAccess.Read, FileShare.Read));
+                try
+                {
                 //*****GET MAP DATA*****//
                 reader.BaseStream.Position = 0x10;
                 indexOffset = reader.ReadInt32();
@@ -49,14 +51,13 @@ namespace PelraLor
                 reader.BaseStream.Position = 0x2C4;
                 fileTableOffset = reader.ReadInt32();
                 reader.BaseStream.Position = 0x198;
+                mapName = "";
                 char nextChar = ' ';
                 // The name is read up to a zero char, which is not appended; ReadChar decodes
                 // UTF-8, so this assumes single-byte names.
                 while (nextChar != 0)
                 {
                     nextChar = reader.ReadChar();
-                    // mapName starts null on a fresh struct, and string concatenation treats null
-                    // as empty.
                     if (nextChar != 0) mapName += Conversions.ToString(nextChar);
                 }
                 //*****GET INDEX DATA*****//
@@ -109,9 +110,13 @@ namespace PelraLor
                         H2Tag[i].TagPath = H2Tag[i].TagPath + Conversions.ToString(tempChar);
                     }
                 }
-                //cleanup
-                reader.Close();
                 MapLoaded = true;
+                }
+                finally
+                {
+                    //cleanup
+                    reader.Close();
+                }
             }
             public void LoadIntoTreeView(TreeView TreeView1, ProgressBar ProgressBar1)
             {
