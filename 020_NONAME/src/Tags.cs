@@ -22,6 +22,8 @@ namespace NO_NAME
         public static void LoadTags(string mPath)
         {
             var TagMan = new BinaryReader(new FileStream(mPath, FileMode.Open, FileAccess.ReadWrite, FileShare.ReadWrite)); // Open a BinReader on the specified map.
+            try
+            {
 
             // Load Tag Information:
             TagMan.BaseStream.Position = Offset.OffsetOfObjectIndex; // Jump to where the tag indexes are located.
@@ -61,7 +63,11 @@ namespace NO_NAME
                     TagsList[i].Path += CurTagChar; // Loop through entire string and store it.
             }
 
-            TagMan.Close();
+            }
+            finally
+            {
+                TagMan.Close();
+            }
         }
 
         public static TreeNode[] LoadWeapTagsIntoTreenodes()
