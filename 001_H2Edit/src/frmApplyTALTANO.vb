@@ -48,8 +48,9 @@ Public Class frmApplyTALTANO
         If ofdOpen.ShowDialog = DialogResult.Cancel Then Exit Sub
         txtTALTANOPatch.Text = ofdOpen.FileName
 
-        TALTANOStream = New FileStream(txtTALTANOPatch.Text, FileMode.Open)
+        TALTANOStream = New FileStream(txtTALTANOPatch.Text, FileMode.Open, FileAccess.Read)
         TALTANOReader = New BinaryReader(TALTANOStream)
+        Try
 
         ' The first eight bytes are read one by one as characters, so the bytes 54 41 4C 54 41 4E
         ' 4F 33 give "TALTANO3".
@@ -71,8 +72,10 @@ Public Class frmApplyTALTANO
         ' Two characters after the tag are skipped, and the description is the next 50 characters.
         TALTANOReader.ReadChars(2)
         lblPatchDescription.Text = New String(TALTANOReader.ReadChars(50))
-        TALTANOReader.Close()
-        TALTANOReader = Nothing
+        Finally
+            TALTANOReader.Close()
+            TALTANOReader = Nothing
+        End Try
     End Sub
 
     Private Sub butOriginalMap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butOriginalMap.Click
