@@ -41,6 +41,7 @@ Public Class frmBlankSpaceInject
         numOfBytes = Val(txtNumOfBytes.Text)
 
         fsStream = New IO.FileStream(txtMetaPath.Text, IO.FileMode.Open)
+        Try
         brReader = New IO.BinaryReader(fsStream)
         bwWriter = New IO.BinaryWriter(fsStream)
         ' The buffer holds the tail from startOffset to the end; for a 0x400-byte file and start
@@ -55,7 +56,9 @@ Public Class frmBlankSpaceInject
             bwWriter.Write(System.Convert.ToByte(&H0))
         Next
         bwWriter.Write(buffer)
-        fsStream.Close()
+        Finally
+            fsStream.Close()
+        End Try
         fsStream = Nothing
         brReader.Close()
         brReader = Nothing
