@@ -1,5 +1,7 @@
 Public Class frmHexUtilities
 
+    Private shownDec As String
+
     Public Sub New()
         MyBase.New()
 
@@ -35,15 +37,18 @@ Public Class frmHexUtilities
     Private Sub butHexDec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butHexDec.Click
         Dim hexval As Boolean
         hexval = False
-        ' The direction depends only on the text length: up to 8 characters is read as hex and
-        ' shown as decimal, and anything longer is treated as decimal.
+        ' Up to 8 characters is read as hex and shown as decimal, and anything longer is
+        ' treated as decimal. A decimal this button has shown is converted back to hex.
         If Len(txtHex.Text.Trim(" "c)) < 9 Then hexval = True
+        If shownDec IsNot Nothing AndAlso txtHex.Text = shownDec Then hexval = False
         If hexval = True Then
             txtHex.Text = Val("&H" + txtHex.Text)
             butHexDec.Text = "Hex"
+            shownDec = txtHex.Text
         Else
-            txtHex.Text = Hex$(txtHex.Text)
+            txtHex.Text = Hex$(Val(txtHex.Text))
             butHexDec.Text = "Dec"
+            shownDec = Nothing
         End If
     End Sub
 
@@ -116,7 +121,7 @@ Public Class frmHexUtilities
             txtHex.Text = Hex$(Val("&H" + meta_offset.Text) + Val("&H" + txtHex.Text) + MainSc.t3hMagic)
             CurrentOpChar = txtHex.Text
             If Len(CurrentOpChar) Mod 2 <> 0 Then
-                CurrentOpChar = CurrentOpChar + "0"
+                CurrentOpChar = "0" + CurrentOpChar
             End If
             If Len(CurrentOpChar) >= 2 Then
                 For LenToLoad = Len(CurrentOpChar) To 1 Step -2

@@ -157,6 +157,7 @@ Public Class H2EditMetaTests
                   End Function
         Assert.Equal("78563412", run(f.butSwapEndian, "12345678"))
         Assert.Equal("255", run(f.butHexDec, "FF"))
+        Assert.Equal("FF", run(f.butHexDec, "255"))
         Assert.Equal("10000100", run(f.butAddMagic, "100"))
         Assert.Equal("100", run(f.butSubtractMagic, "10000100"))
         ' The pointer at bipd+0x14 as its bytes read in a hex view, and back.
