@@ -172,20 +172,20 @@ Public Class frmRebuild
                     If HaloMap.version = 8 Then
                         Select Case a.Name
                             Case "TagClass"
-                                newTags(newTags.Length - 1).TagClass = a.ChildNodes(0).InnerText
+                                newTags(newTags.Length - 1).TagClass = a.InnerText
                             Case "Filename"
-                                newTags(newTags.Length - 1).Filename = a.ChildNodes(0).InnerText
+                                newTags(newTags.Length - 1).Filename = a.InnerText
                         End Select
                     Else
                         Select Case a.Name
                             Case "TagClass1"
-                                newTags(newTags.Length - 1).TagClass = a.ChildNodes(0).InnerText
+                                newTags(newTags.Length - 1).TagClass = a.InnerText
                             Case "TagClass2"
-                                newTags(newTags.Length - 1).TagClass2 = a.ChildNodes(0).InnerText
+                                newTags(newTags.Length - 1).TagClass2 = a.InnerText
                             Case "TagClass3"
-                                newTags(newTags.Length - 1).TagClass3 = a.ChildNodes(0).InnerText
+                                newTags(newTags.Length - 1).TagClass3 = a.InnerText
                             Case "Filename"
-                                newTags(newTags.Length - 1).Filename = a.ChildNodes(0).InnerText
+                                newTags(newTags.Length - 1).Filename = a.InnerText
                         End Select
                     End If
 
@@ -242,9 +242,9 @@ Public Class frmRebuild
     Function ReadBSP(ByVal x As Integer)
         Dim fs As New IO.FileStream(newTags(x).FilePath, IO.FileMode.Open)
         Dim br8 As New BinaryReader(fs)
-        ' "/" divides as Double and the result is rounded to Integer, so a MetaLen of 40 gives 10
+        ' "\" divides as Integer and drops any remainder, so a MetaLen of 40 gives 10
         ' values. The values are stored in bChunk as text.
-        Dim ln As Integer = newTags(x).MetaLen / 4
+        Dim ln As Integer = newTags(x).MetaLen \ 4
         ReDim bChunk(ln - 1)
         Dim i As Integer
         For i = 0 To ln - 1
