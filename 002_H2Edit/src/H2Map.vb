@@ -44,6 +44,7 @@ Public Class H2Map
             ' FileMode.Open throws if the file does not exist.
             Dim file As New System.IO.FileStream(mapSelection, IO.FileMode.Open)
             br = New System.IO.BinaryReader(file)
+            Try
 
             mapLength = br.BaseStream.Length
             ' An empty file is rejected before any read, since ReadChars(4) would return nothing
@@ -296,6 +297,10 @@ Public Class H2Map
             file = Nothing
             br.Close()
             br = Nothing
+            Finally
+                If br IsNot Nothing Then br.Close()
+                If file IsNot Nothing Then file.Close()
+            End Try
         End Function
 
         'Used this function instead of being loaded from tag
