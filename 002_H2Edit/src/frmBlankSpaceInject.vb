@@ -34,6 +34,7 @@ Public Class frmBlankSpaceInject
         Dim objMetaStream As New IO.FileStream(txtMetaPath.Text, IO.FileMode.Open)
         Dim objBReader As New IO.BinaryReader(objMetaStream)
         Dim objBWriter As New IO.BinaryWriter(objMetaStream)
+        Try
 
         ' Buffer holds everything from the offset to the end: a 100-byte file with offset 10 hex
         ' keeps 84 bytes.
@@ -50,12 +51,14 @@ Public Class frmBlankSpaceInject
         Next
         objBWriter.Write(bytes)
 
+        Finally
         objMetaStream.Close()
         objMetaStream = Nothing
         objBReader.Close()
         objBReader = Nothing
         objBWriter.Close()
         objBWriter = Nothing
+        End Try
 
         '########## Adjust META ##########
         Dim xmlMetaDoc As New System.Xml.XmlDocument()
