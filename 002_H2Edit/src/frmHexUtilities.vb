@@ -3,6 +3,7 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Public Class frmHexUtilities
     Inherits System.Windows.Forms.Form
+    Private shownDec As String
     ''' <summary>
     ''' Reverses the byte order two hex digits at a time, so "12345678" becomes "78563412". Empty
     ''' text stays empty.
@@ -27,17 +28,20 @@ Public Class frmHexUtilities
     Private Sub butHexDec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butHexDec.Click
         Dim cThing As Boolean
         cThing = False
-        ' The direction depends only on the trimmed length, not on the button caption. Up to 8
-        ' characters are read as hex and shown as decimal.
+        ' Up to 8 characters are read as hex and shown as decimal. A decimal this button has
+        ' shown is converted back to hex.
         If VB.Len(txtHex.Text.Trim(" "c)) < 9 Then
             cThing = True
         End If
+        If shownDec IsNot Nothing AndAlso txtHex.Text = shownDec Then cThing = False
         If cThing Then
             txtHex.Text = Val("&H" & txtHex.Text)
             butHexDec.Text = "Hex"
+            shownDec = txtHex.Text
         Else
-            txtHex.Text = Hex(txtHex.Text)
+            txtHex.Text = Hex(Val(txtHex.Text))
             butHexDec.Text = "Dec"
+            shownDec = Nothing
         End If
     End Sub
     Private Sub butAddMagic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butAddMagic.Click
@@ -89,7 +93,7 @@ Public Class frmHexUtilities
         Dim txthex2 As String
         txthex2 = txtHex.Text
         If VB.Len(txthex2) Mod 2 <> 0 Then
-            txthex2 = txthex2 & "0"
+            txthex2 = "0" & txthex2
         End If
         If VB.Len(txthex2) >= 2 Then
             For x = VB.Len(txthex2) To 1 Step -2
