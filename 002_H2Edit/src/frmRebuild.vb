@@ -74,6 +74,7 @@ Public Class frmRebuild
         ReDim newTags(0)
         'Read the globals
         ReadFiles("globals\globals", "matg")
+        ReDim Preserve newTags(newTags.Length)
         ' Globals go in first, so any scenario dependency on them is treated as a duplicate.
         ReadFiles(scenarioName, "scnr")
         MsgBox(newTags.Length)
@@ -93,6 +94,7 @@ Public Class frmRebuild
         mapReader.BaseStream.Position = map_file_length + 4
         Dim scenardioIndex As Long = mapReader.ReadInt32
         Dim mapWriter As New BinaryWriter(New FileStream(ofdSave.FileName, FileMode.Create))
+        Try
         mapReader.BaseStream.Position = 0
         ' Copies in 4-byte steps and stops only on an exact hit, so the length must be a multiple
         ' of 4.
@@ -103,12 +105,14 @@ Public Class frmRebuild
         For X As Integer = 1 To scenardioIndex * 3
             mapWriter.Write(mapReader.ReadInt32)
         Next
+        Finally
         mapWriter.Close()
         mapWriter = Nothing
         mapStream.Close()
         mapStream = Nothing
         mapReader.Close()
         mapReader = Nothing
+        End Try
     End Function
 
     Public Function ReadFiles(ByVal path As String, ByVal tagClass As String)
