@@ -1,7 +1,7 @@
 Public Class frmTagEditor
 
     Private Sub frmTagEditor_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
-        If Me.Width <> 232 And Me.Height <> 40 Then
+        If Me.Width <> 232 OrElse Me.Height <> 40 Then
             MainSc.LastPluginWidth = Me.Width
             MainSc.LastPluginHeight = Me.Height
         End If
