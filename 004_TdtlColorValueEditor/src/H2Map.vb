@@ -28,6 +28,7 @@ Public Class H2Map
         Public Sub LoadH2Map()
 
             Dim BinRead As New IO.BinaryReader(New System.IO.FileStream(MapLocation, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read))
+            Try
             Dim i As Integer
             Dim H2TagValuesOffset As Long
             Dim achar As Char
@@ -93,7 +94,9 @@ Public Class H2Map
                     H2Tag(i).TagPath = H2Tag(i).TagPath & achar
                 Loop
             Next
-            BinRead.Close()
+            Finally
+                BinRead.Close()
+            End Try
             MapLoaded = True
         End Sub
         Public Sub LoadIntoTreeView(ByVal TreeView1 As TreeView, ByVal ProgressBar1 As ProgressBar)
@@ -178,6 +181,7 @@ Public Class H2Map
             H2ReflexiveCount = 1
 
             Dim BinRead As New IO.BinaryReader(New System.IO.FileStream(MapLocation, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read))
+            Try
             If metaAddress < 0 OrElse metaSize < 0 OrElse metaAddress + metaSize > BinRead.BaseStream.Length Then
                 BinRead.Close()
                 Throw New InvalidDataException("The tag's meta data does not fit inside the file.")
@@ -185,7 +189,7 @@ Public Class H2Map
             BinRead.BaseStream.Position = metaAddress
             ' Each step reads 8 bytes (class then ID), so the offset - 8 below points at the class
             ' chars.
-            For i = 0 To metaSize - 4 Step 4
+            For i = 0 To metaSize - 8 Step 4
                 BinRead.BaseStream.Position = metaAddress + i
                 achar = System.Text.Encoding.ASCII.GetString(BinRead.ReadBytes(4))
                 achar = StrReverse(achar)
@@ -246,7 +250,9 @@ Public Class H2Map
             ReDim Preserve H2Dependancy(H2DependancyCount)
             ReDim Preserve H2LoneID(H2LoneIDCount)
             ReDim Preserve H2Reflexive(H2ReflexiveCount)
-            BinRead.Close()
+            Finally
+                BinRead.Close()
+            End Try
         End Sub
         Public Sub LoadDepLoneIDAndReflexIntoListView(ByVal ListView1 As ListBox, ByVal ListType As Integer)
             Dim i As Integer
