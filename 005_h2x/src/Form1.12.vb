@@ -9,6 +9,7 @@ Partial Public Class Form1
         Dim newbinary As BinaryReader
         Dim stream As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
         newbinary = New BinaryReader(stream)
+        Try
         newbinary.BaseStream.Seek(offset + &H98, SeekOrigin.Begin)
         Dim i, row As Object
         Dim namecount As Object = newbinary.ReadInt16
@@ -36,15 +37,16 @@ Partial Public Class Form1
         newbinary.BaseStream.Seek(offset + &H160, SeekOrigin.Begin)
         LocChunk = newbinary.ReadInt16
         newbinary.ReadInt16()
-        ' With no squads the panel is not cleared, so any earlier rows stay visible.
+        ' With no squads the panel is cleared, so no earlier rows stay visible.
         If LocChunk = 0 Then
+            ClearScnrPanel()
             newbinary.Close()
             stream.Close()
             Exit Sub
         End If
         AIData.AIIndexOffset = newbinary.ReadInt32 - map.SecondaryMagic
         Dim j As Object
-        scnrpanel.Controls.Clear()
+        ClearScnrPanel()
         ReDim AIData.AILoc(LocChunk - 1)
         ReDim AIData.AIRef(LocChunk - 1)
         ReDim AIData.scriptlabel(LocChunk - 1)
@@ -219,5 +221,16 @@ Partial Public Class Form1
             Application.DoEvents()
         Next
 
+        Finally
+            newbinary.Close()
+            stream.Close()
+        End Try
+    End Sub
+
+    Private Sub ClearScnrPanel()
+        For idx As Integer = scnrpanel.Controls.Count - 1 To 0 Step -1
+            scnrpanel.Controls(idx).Dispose()
+        Next
+        scnrpanel.Controls.Clear()
     End Sub
 End Class
