@@ -42,6 +42,7 @@ Partial Public Class Form1
         ' Closing the reader also closes its stream, so the file is reopened to write.
         stream = New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open)
         writer = New System.IO.BinaryWriter(stream)
+        Try
 
 
         Dim pos As Integer = 0
@@ -75,8 +76,10 @@ Partial Public Class Form1
             Next
 
         Next
-        writer.Close()
-        stream.Close()
+        Finally
+            writer.Close()
+            stream.Close()
+        End Try
         MsgBox("done")
 
     End Sub
