@@ -10,7 +10,9 @@ Partial Public Class Form1
         ' OpenOrCreate creates a missing layout file empty; the length check below then exits
         ' without building anything.
         Dim MainStream As New FileStream(CStr(path), FileMode.OpenOrCreate)
-        Dim SecondaryStream As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
+        Dim SecondaryStream As FileStream = Nothing
+        Try
+        SecondaryStream = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
 
         If MainStream.Length < 1 Then
             MainStream.Close()
@@ -674,7 +676,8 @@ ahsdfjsdj:
                     If boogabooga = -1 Then
                         arrblag(l) = "Nulled Out"
                     Else
-                        arrblag(l) = my.Name(FindByID(boogabooga))
+                        Dim tagIndex As Integer = FindByID(boogabooga)
+                        If tagIndex = -1 Then arrblag(l) = "Nulled Out" Else arrblag(l) = my.Name(tagIndex)
                     End If
                     combobox1.Items.Add(arrblag(l))
                 Next
@@ -684,7 +687,7 @@ ahsdfjsdj:
 
                 If indexvalue = -1 Then
                     combobox1.SelectedIndex = blarp
-                Else
+                ElseIf indexvalue >= 0 And indexvalue <= blarp Then
                     combobox1.SelectedIndex = indexvalue
                 End If
 
@@ -723,6 +726,12 @@ fuk:
         SecondaryStream.Close()
         pluginpanel.Enabled = True
         TreeView1.Enabled = True
+        Finally
+            MainStream.Close()
+            If SecondaryStream IsNot Nothing Then SecondaryStream.Close()
+            pluginpanel.Enabled = True
+            TreeView1.Enabled = True
+        End Try
     End Sub
 
     ''' <summary>
