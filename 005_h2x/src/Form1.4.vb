@@ -124,8 +124,8 @@ Partial Public Class Form1
             rawoffcount1 = rawoffcount1 And &H3FFFFFFF
             anim.RawOffset(countsub) = rawoffcount1
             ' TotalSize adds the gaps between successive internal packet offsets, plus the last
-            ' packet's size. Take internal packets at &H100 (size &H20) and &H140 (size &H10), the
-            ' last being at &H140: TotalSize is &H50 and RealSize is &H30.
+            ' internal packet's size. Take internal packets at &H100 (size &H20) and &H140 (size
+            ' &H10), the last being at &H140: TotalSize is &H50 and RealSize is &H30.
             If Val(rawoffcheck) = 0 Then
                 If countnoted > 0 Then
                     tempSize = tempSize + (anim.RawOffset(countsub) - anim.RawOffset(countended))
@@ -134,8 +134,8 @@ Partial Public Class Form1
                 realSize = realSize + anim.RawSize(countsub)
                 countended = countsub
             End If
-            If countsub = ref.PacketCount(anim.PackCount) - 1 Then
-                tempSize = tempSize + anim.RawSize(countsub)
+            If countsub = ref.PacketCount(anim.PackCount) - 1 And countnoted > 0 Then
+                tempSize = tempSize + anim.RawSize(countended)
             End If
         Next
         br.Close()
@@ -174,6 +174,8 @@ Partial Public Class Form1
                 ' An empty external file ends the function here, so RealSize, TotalSize and the
                 ' labels keep their old values.
                 If bss.Length < 1 Then
+                    brr.Close()
+                    bss.Close()
                     Exit Function
                 End If
                 brr.BaseStream.Seek(anim.RawOffset(countsub), 0)
