@@ -6,7 +6,7 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Function ModelData(ByVal offset, ByVal xsize)
-        Dim fs As New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
+        Dim fs As New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
         Dim reader As New IO.BinaryReader(fs)
 
 
@@ -197,7 +197,7 @@ Partial Public Class Form1
             If h2x.ModelData.ExternalMap(pos) = 3 Then filename = Mid(OpenFileDialog1.FileName, 1, OpenFileDialog1.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "single_player_shared.map"
 
 
-            fs = New IO.FileStream(filename, IO.FileMode.Open)
+            fs = New IO.FileStream(filename, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
             reader = New IO.BinaryReader(fs)
             If h2x.ModelData.RawSize(pos) < 0 OrElse CLng(h2x.ModelData.RawOffset(pos)) < 0 OrElse CLng(h2x.ModelData.RawOffset(pos)) + CLng(h2x.ModelData.RawSize(pos)) > fs.Length Then
                 reader.Close()
@@ -339,7 +339,7 @@ Partial Public Class Form1
                 ' YOU MUST NOT SIZE TO + 1, OR YOU'LL READ AN ADDITIONAL FUCKING ARRAY ELEMENT.
 
                 h2x.ModelData.FixedIndices(pos)(fidx) = temparray
-                ReDim Preserve h2x.ModelData.FixedIndices(pos)(fidx)(tctr)
+                ReDim Preserve h2x.ModelData.FixedIndices(pos)(fidx)(tctr - 1)
 
             Next fidx
 
