@@ -19,7 +19,9 @@ Partial Public Class Form1
         Dim idd As Integer
         Dim tas, pc, checker1, checker2, checker3, typename, l As Object
         Me.Enabled = False
-        Dim fs As New System.IO.FileStream(OpenFileDialog1.FileName, FileMode.Open)
+        Dim fs As System.IO.FileStream = Nothing
+        Try
+        fs = New System.IO.FileStream(OpenFileDialog1.FileName, FileMode.Open)
         br = New BinaryReader(fs)
         br.BaseStream.Seek(xoff, SeekOrigin.Begin)
         ' The loop reads the tag as a run of 4-byte words, with t as the word index from xoff.
@@ -111,12 +113,14 @@ Partial Public Class Form1
                 End If
             End If
         Next t
+        Finally
         ProgressBar1.Value = 0
         ' The form is disabled during the scan so that clicks handled by DoEvents cannot start
         ' another scan.
         Me.Enabled = True
-        br.Close()
-        fs.Close()
+        If br IsNot Nothing Then br.Close()
+        If fs IsNot Nothing Then fs.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' This returns the first tag index with this ID, or -1 when none of the first FileCount tags
