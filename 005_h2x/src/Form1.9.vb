@@ -10,6 +10,10 @@ Partial Public Class Form1
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
 
+        Dim temp As Int32
+        ' metasize.Text must convert to an Int32, or the assignment throws before anything is
+        ' written.
+        temp = metasize.Text
         Dim mapFile As FileStream
         mapFile = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
         Dim rd As BinaryWriter
@@ -17,10 +21,6 @@ Partial Public Class Form1
         ' Tag entries are 16 bytes, with the size at byte 12. For SelectedTag 3, the size sits at
         ' TagsOffset + 60.
         rd.Seek(map.TagsOffset + (map.SelectedTag * 16) + 12, SeekOrigin.Begin)
-        Dim temp As Int32
-        ' metasize.Text must convert to an Int32, or the assignment throws before anything is
-        ' written.
-        temp = metasize.Text
         rd.Write(temp)
         Dim wr As New StreamWriter(mapFile)
         wr.BaseStream.Seek((map.TagsOffset + (map.SelectedTag * 16)), SeekOrigin.Begin)
