@@ -64,7 +64,7 @@ Public Class ModelViewer
             ' winding decides which faces show.
             device.RenderState.CullMode = Cull.CounterClockwise
             device.Transform.Projection = Matrix.PerspectiveFovLH( _
-                CSng(Math.PI / 4), 1.0F, 0.0F, 100.0F)
+                CSng(Math.PI / 4), 1.0F, 0.1F, 100.0F)
 
             ' Load moon texture
             ReDim MoonTexture(1)
@@ -109,7 +109,7 @@ Public Class ModelViewer
             vertexBuffer(I).Unlock()
             LockSize(0) = ModelData.IndiceCount(ModelData.modnum)
             ' NoSystemLock keeps the system lock from being held while the indices are copied.
-            Dim IIIndices As Short() = CType(indexBuffer(I).Lock(0, LockFlags.NoSystemLock), Short())
+            Dim IIIndices As Short() = CType(indexBuffer(I).Lock(0, GetType(Short), LockFlags.NoSystemLock, LockSize), Short())
             ' do the copy
             For A As Object = 0 To ModelData.IndiceCount(ModelData.modnum) - 1
                 IIIndices(A) = ModelData.Indices(ModelData.modnum)(A)
@@ -152,7 +152,7 @@ Public Class ModelViewer
             If TexCount > 1 Then TexCount = 0
             Dim vertices As Object = ModelData.VerticeCount(ModelData.modnum)
             device.DrawIndexedPrimitives(PrimitiveType.TriangleStrip, _
-                0, 0, vertices, 0, ModelData.IndiceCount(ModelData.modnum))
+                0, 0, vertices, 0, ModelData.IndiceCount(ModelData.modnum) - 2)
 
         Next
         device.EndScene()
@@ -238,38 +238,38 @@ Public Class ModelViewer
             ' Each key rebuilds the world transform from the stored offsets and angles rather than
             ' adjusting the previous one. Xangle is passed as yaw and Zangle as pitch.
             device.Transform.World = Matrix.RotationYawPitchRoll(Xangle, Zangle, 0.0)
-            device.Transform.World = device.Transform.World + Matrix.Translation(New Vector3(CSng(ModelX), CSng(ModelY), CSng(Zoom)))
+            device.Transform.World = device.Transform.World * Matrix.Translation(New Vector3(CSng(ModelX), CSng(ModelY), CSng(Zoom)))
         ElseIf e.KeyCode = Keys.D Then
             ModelX = ModelX + 0.2F
             device.Transform.World = Matrix.RotationYawPitchRoll(Xangle, Zangle, 0.0)
-            device.Transform.World = device.Transform.World + Matrix.Translation(New Vector3(CSng(ModelX), CSng(ModelY), CSng(Zoom)))
+            device.Transform.World = device.Transform.World * Matrix.Translation(New Vector3(CSng(ModelX), CSng(ModelY), CSng(Zoom)))
         ElseIf e.KeyCode = Keys.W Then
             ModelY = ModelY - 0.2F
             device.Transform.World = Matrix.RotationYawPitchRoll(Xangle, Zangle, 0.0)
-            device.Transform.World = device.Transform.World + Matrix.Translation(New Vector3(CSng(ModelX), CSng(ModelY), CSng(Zoom)))
+            device.Transform.World = device.Transform.World * Matrix.Translation(New Vector3(CSng(ModelX), CSng(ModelY), CSng(Zoom)))
         ElseIf e.KeyCode = Keys.S Then
             ModelY = ModelY + 0.2F
             device.Transform.World = Matrix.RotationYawPitchRoll(Xangle, Zangle, 0.0)
-            device.Transform.World = device.Transform.World + Matrix.Translation(New Vector3(CSng(ModelX), CSng(ModelY), CSng(Zoom)))
+            device.Transform.World = device.Transform.World * Matrix.Translation(New Vector3(CSng(ModelX), CSng(ModelY), CSng(Zoom)))
         ElseIf e.KeyCode = Keys.Z Then
             Zoom = Zoom - 0.2F
             device.Transform.World = Matrix.RotationYawPitchRoll(Xangle, Zangle, 0.0)
-            device.Transform.World = device.Transform.World + Matrix.Translation(New Vector3(CSng(ModelX), CSng(ModelY), CSng(Zoom)))
+            device.Transform.World = device.Transform.World * Matrix.Translation(New Vector3(CSng(ModelX), CSng(ModelY), CSng(Zoom)))
         ElseIf e.KeyCode = Keys.X Then
             Zoom = Zoom + 0.2F
             device.Transform.World = Matrix.RotationYawPitchRoll(Xangle, Zangle, 0.0)
-            device.Transform.World = device.Transform.World + Matrix.Translation(New Vector3(CSng(ModelX), CSng(ModelY), CSng(Zoom)))
+            device.Transform.World = device.Transform.World * Matrix.Translation(New Vector3(CSng(ModelX), CSng(ModelY), CSng(Zoom)))
         ElseIf e.KeyCode = Keys.Space Then
             Zangle = Zangle + 0.1F
-            ' Each Space press adds 0.1; once the value passes 360 it returns to 0.
-            If Zangle > 360 Then Zangle = 0
+            ' Each Space press adds 0.1 rad; once the value passes a full turn it wraps back.
+            If Zangle > 2 * Math.PI Then Zangle = Zangle - CSng(2 * Math.PI)
             device.Transform.World = Matrix.RotationYawPitchRoll(Xangle, Zangle, 0.0)
-            device.Transform.World = device.Transform.World + Matrix.Translation(New Vector3(CSng(ModelX), CSng(ModelY), CSng(Zoom)))
+            device.Transform.World = device.Transform.World * Matrix.Translation(New Vector3(CSng(ModelX), CSng(ModelY), CSng(Zoom)))
         ElseIf e.KeyCode = Keys.ControlKey Then
             Xangle = Xangle + 0.2F
-            If Xangle > 360 Then Xangle = 0
+            If Xangle > 2 * Math.PI Then Xangle = Xangle - CSng(2 * Math.PI)
             device.Transform.World = Matrix.RotationYawPitchRoll(Xangle, Zangle, 0.0)
-            device.Transform.World = device.Transform.World + Matrix.Translation(New Vector3(CSng(ModelX), CSng(ModelY), CSng(Zoom)))
+            device.Transform.World = device.Transform.World * Matrix.Translation(New Vector3(CSng(ModelX), CSng(ModelY), CSng(Zoom)))
         ElseIf e.KeyCode = Keys.Tab Then
             ' Toggles fill mode on every Tab press, starting from the wireframe set in
             ' InitializeGraphics.

@@ -24,7 +24,7 @@ namespace Microsoft.DirectX
         public static Matrix Translation(Vector3 v) => new Matrix();
         public static Matrix Multiply(Matrix left, Matrix right) => new Matrix();
         public static Matrix PerspectiveFovLH(float fieldOfViewY, float aspectRatio, float znearPlane, float zfarPlane) => new Matrix();
-        public static Matrix operator +(Matrix left, Matrix right) => new Matrix();
+        public static Matrix operator *(Matrix left, Matrix right) => new Matrix();
     }
 }
 
@@ -116,9 +116,9 @@ namespace Microsoft.DirectX.Direct3D
 
     public class IndexBuffer
     {
-        private readonly Type type; private readonly int count;
-        public IndexBuffer(Type typeIndexType, int numberIndices, Device device, Usage usage, Pool pool) { type = typeIndexType; count = numberIndices; }
-        public Array Lock(int offsetToLock, LockFlags flags) => Array.CreateInstance(type, count);
+        private readonly int count;
+        public IndexBuffer(Type typeIndexType, int numberIndices, Device device, Usage usage, Pool pool) { count = numberIndices; }
+        public Array Lock(int offsetToLock, Type typeLock, LockFlags flags, params int[] ranks) => Array.CreateInstance(typeLock, ranks.Length > 0 ? ranks[0] : count);
         public void Unlock() { }
     }
 
