@@ -36,7 +36,7 @@ Partial Public Class collViewer
             presentParams.EnableAutoDepthStencil = True
             presentParams.AutoDepthStencilFormat = DepthFormat.D16
             presentParams.BackBufferCount = 1
-            presentParams.BackBufferFormat = Microsoft.DirectX.Direct3D.Format.Dxt1
+            presentParams.BackBufferFormat = Microsoft.DirectX.Direct3D.Format.Unknown
             presentParams.BackBufferHeight = 500
             presentParams.BackBufferWidth = 500
 
@@ -85,7 +85,7 @@ Partial Public Class collViewer
         dev.BeginScene()
 
         ' Create a vertex buffer
-        vertexBuffer = New VertexBuffer(GetType(CustomVertex.PositionTextured), collData.VerticeCount, device, Usage.WriteOnly, VertexFormats.Position Or VertexFormats.Texture0, Pool.Managed)
+        vertexBuffer = New VertexBuffer(GetType(CustomVertex.PositionTextured), collData.VerticeCount, device, Usage.WriteOnly, VertexFormats.Position Or VertexFormats.Texture1, Pool.Managed)
         ' Attempt to lock the vertex buffer. This will return an array of
         ' CustomVertex objects. 
 
@@ -142,7 +142,7 @@ Partial Public Class collViewer
         ' Render the primitives on screen 
         device.DrawPrimitives( _
             PrimitiveType.LineStrip, _
-            0, collData.VerticeCount)
+            0, collData.VerticeCount - 1)
 
         ' End the scene 
         device.EndScene()
@@ -275,7 +275,7 @@ Partial Public Class collViewer
             ' pitch, about X.
             Zangle = Zangle + 0.2F
 
-            If Zangle > 360 Then Zangle = 0
+            If Zangle > 2 * Math.PI Then Zangle = Zangle - CSng(2 * Math.PI)
 
             device.Transform.World = Matrix.Identity
             device.Transform.World = Matrix.Multiply(device.Transform.World, Matrix.Translation(New Vector3(ModelX, ModelY, Zoom)))
@@ -284,7 +284,7 @@ Partial Public Class collViewer
             ' Xangle is the yaw, about Y.
             Xangle = Xangle + 0.2F
 
-            If Xangle > 360 Then Xangle = 0
+            If Xangle > 2 * Math.PI Then Xangle = Xangle - CSng(2 * Math.PI)
             device.Transform.World = Matrix.Identity
             device.Transform.World = Matrix.Multiply(device.Transform.World, Matrix.RotationYawPitchRoll(Xangle, Zangle, 0))
             device.Transform.World = Matrix.Multiply(device.Transform.World, Matrix.Translation(New Vector3(ModelX, ModelY, Zoom)))

@@ -35,8 +35,8 @@ namespace Microsoft.DirectX.Direct3D
     public enum SwapEffect { Discard = 1 }
     public enum PresentInterval { Immediate = -2147483648 }
     public enum DepthFormat { D16 = 80 }
-    public enum Format { Dxt1 = 827611204 }
-    [Flags] public enum VertexFormats { Position = 2, Texture0 = 0, Texture1 = 256 }
+    public enum Format { Unknown = 0 }
+    [Flags] public enum VertexFormats { Position = 2, Texture1 = 256 }
     public enum FillMode { WireFrame = 2, Solid = 3 }
     public enum Cull { CounterClockwise = 3 }
     [Flags] public enum Usage { WriteOnly = 8 }
