@@ -21,7 +21,7 @@ Public Class H2Map
         Dim objectIndexOffset As Long
         Dim objectCount As Long
         Public Sub LoadH2Map()
-            Dim sr As New System.IO.BinaryReader(New System.IO.FileStream(MapLocation, IO.FileMode.Open, System.IO.FileAccess.Read, IO.FileShare.Read))
+            Using sr As New System.IO.BinaryReader(New System.IO.FileStream(MapLocation, IO.FileMode.Open, System.IO.FileAccess.Read, IO.FileShare.Read))
             Dim primaryMagicConstant As Long
             'Basic Map Info
             sr.BaseStream.Position = 16
@@ -33,6 +33,7 @@ Public Class H2Map
             fileTableOffset = sr.ReadInt32
 
             'Map Name
+            Me.mapName = ""
             sr.BaseStream.Position = 408
             Dim c As Char = " "
             Do Until c = ChrW(0)
@@ -88,6 +89,7 @@ Public Class H2Map
             Next
             sr.Close()
             Me.MapLoaded = True
+            End Using
         End Sub
         Public Sub LoadIntoTreeView(ByVal TreeView1 As System.Windows.Forms.TreeView, ByVal ProgressBar1 As System.Windows.Forms.ProgressBar)
             TreeView1.Nodes.Add("Map(" & Me.mapName & ")")
