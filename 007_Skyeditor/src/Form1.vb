@@ -127,6 +127,7 @@ Public Class Form1
             ReDim bytearray(filesize - 1)
             prober.BaseStream.Seek(0, SeekOrigin.Begin)
             bytearray = prober.ReadBytes(filesize)
+            prober.Close()
 
             loadtagsfast()
             ListBox1.Items.Clear()
@@ -157,6 +158,7 @@ Public Class Form1
         Dim lights1 As Object = prober.ReadInt32
         prober.BaseStream.Seek(trout + 1124, SeekOrigin.Begin)
         Dim lights2 As Object = prober.ReadInt32
+        prober.Close()
         ' These values must match the ones written in Button1_Click; any other value leaves the
         ' whole group unchecked.
         If lights1 = 0 Then
@@ -203,6 +205,7 @@ Public Class Form1
             lights1 = 167775632
         Else
             MsgBox("Error")
+            prober.Close()
             Exit Sub
         End If
         If RadioButton5.Checked = True Then
@@ -215,6 +218,7 @@ Public Class Form1
             lights2 = 285214107
         Else
             MsgBox("Error")
+            prober.Close()
             Exit Sub
         End If
         ' Writing an Integer stores four little-endian bytes, the same layout ReadInt32 reads
