@@ -58,6 +58,7 @@ Public Class Halo2Map
             'load functions
 
             Dim mapReader As New IO.BinaryReader(New IO.FileStream(mapSelection, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite))
+            Try
             mapLength = mapReader.BaseStream.Length
             ' A zero-length file is rejected before any header read.
             If CDbl(mapLength) <> 0 Then
@@ -277,7 +278,9 @@ Public Class Halo2Map
             'program proper, not loading run
 
             mapLoaded = True
-            mapReader.Close()
+            Finally
+                mapReader.Close()
+            End Try
         End Sub
 
 
