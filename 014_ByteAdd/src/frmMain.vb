@@ -29,7 +29,8 @@ Public Class frmMain
         ' Moving to the end makes each Write append after the existing bytes instead of
         ' overwriting from offset 0.
         bwByte.BaseStream.Position = bwByte.BaseStream.Length
-        Dim iNumBytes As Integer = InputBox("How many bytes would you like to add?", "How many byte h4x?")
+        Dim iNumBytes As Integer
+        Integer.TryParse(InputBox("How many bytes would you like to add?", "How many byte h4x?"), iNumBytes)
         If iNumBytes < 1 Then
             MsgBox("You must enter a number greater than 0", MsgBoxStyle.Information, "Number of bytes")
             bwByte.Close()
@@ -39,20 +40,27 @@ Public Class frmMain
         If sByteType = "" Then
             sByteType = "ff"
         End If
-        ' The "&h" prefix makes CInt read the text as hexadecimal, so "ff" gives 255 and "00"
-        ' gives 0; anything above ff cannot fit in a Byte.
-        Dim bByte As Byte = CInt("&h" + sByteType)
+        ' The text is read as hexadecimal, so "ff" gives 255 and "00" gives 0; anything above ff
+        ' cannot fit in a Byte.
+        Dim bByte As Byte
+        If Not Byte.TryParse(sByteType, System.Globalization.NumberStyles.HexNumber, Nothing, bByte) Then
+            MsgBox("You must enter a hex byte from 00 to ff", MsgBoxStyle.Information, "Kind of byte")
+            bwByte.Close()
+            Exit Sub
+        End If
         ' The range matches iCount, so every Value set in the loop stays within bounds.
         pbrStatus.Minimum = 1
         pbrStatus.Maximum = iNumBytes
         pbrStatus.Value = 1
         Dim iCount As Integer
+        butAddByte.Enabled = False
         For iCount = 1 To iNumBytes
             ' Lets the form repaint the progress bar while this loop runs.
             Application.DoEvents()
             bwByte.Write(bByte)
             pbrStatus.Value = iCount
         Next
+        butAddByte.Enabled = True
         MsgBox("Done! added " + CStr(iNumBytes) + " bytes of " + sByteType + ".", MsgBoxStyle.Information, "Complete")
         pbrStatus.Value = 1
         fsByte.Close()

@@ -20,16 +20,19 @@ Public Class ByteAddTests
         Assert.Equal(New Byte() {1, 2, 3, &HAB, &HAB, &HAB, &HAB}, IO.File.ReadAllBytes(path))
     End Sub
 
-    ' A count below 1 is refused and adds nothing; a blank byte means ff.
+    ' A count below 1 or not a number, and a byte above ff, are refused and add nothing; a blank
+    ' byte means ff.
     <Fact>
     Public Sub RefusesZeroAndTakesFfForBlank()
         Dim path = FileOf(7)
-        Using f As New frmMain(), d As New Dialogs(path, "0", path, "2", "")
+        Using f As New frmMain(), d As New Dialogs(path, "0", path, "two", path, "2", "1ff", path, "2", "")
             f.Show()
+            For Each refused In {"You must enter a number greater than 0", "You must enter a number greater than 0", "You must enter a hex byte from 00 to ff"}
+                f.butAddByte.PerformClick()
+                Assert.Equal(refused, d.Shown.Last())
+                Assert.Equal(New Byte() {7}, IO.File.ReadAllBytes(path))
+            Next
             f.butAddByte.PerformClick()
-            Assert.Equal(New Byte() {7}, IO.File.ReadAllBytes(path))
-            f.butAddByte.PerformClick()
-            Assert.Equal("You must enter a number greater than 0", d.Shown(0))
         End Using
         Assert.Equal(New Byte() {7, &HFF, &HFF}, IO.File.ReadAllBytes(path))
     End Sub
