@@ -26,6 +26,9 @@ Public Class Form1
             Halo2Map.mapSelection = OpenFileDialog1.FileName
             Halo2Map.LoadMap()
 
+            ListBox1.Items.Clear()
+            bipdoffsets.Items.Clear()
+            bipdsizes.Items.Clear()
             ' Tags are read from index 1 through tagCount.
             For i As Integer = 1 To Halo2Map.tagCount   'Allows you to select which [bipd] you want to change.
                 If Halo2Map.tag(i).tagClass = "bipd" Then
@@ -66,10 +69,14 @@ Public Class Form1
 
     Private Sub TutorialToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TutorialToolStripMenuItem.Click
         Dim browser As New WebBrowser
+        Dim tutorialform As New Form
         With browser
+            .Dock = DockStyle.Fill
             .Visible = True
             .Navigate("http://www.tutorials.example/h2bftut.htm")
         End With
+        tutorialform.Controls.Add(browser)
+        tutorialform.Show()
     End Sub
 
     Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
@@ -298,8 +305,10 @@ Public Class Form1
         System.Windows.Forms.Application.DoEvents()
         ' hlmtdepoffset already points four bytes past the matched class, so the id lands in the
         ' word after it.
-        bw.BaseStream.Position = bipdoffset + hlmtdepoffset
-        bw.Write(hlmtid)
+        If hlmtdepoffset <> 0 Then
+            bw.BaseStream.Position = bipdoffset + hlmtdepoffset
+            bw.Write(hlmtid)
+        End If
         bw.Flush()
         bw.Close()
         bw = Nothing

@@ -40,8 +40,12 @@ Public Class Halo2bipdFixerTests
         Dim m As TestMap = Nothing
         Dim path = FixerMap(m)
         Dim before = IO.File.ReadAllBytes(path)
-        Using f As New Form1(), d As New Dialogs(path)
+        Using f As New Form1(), d As New Dialogs(path, path)
+            ' Opening the map again lists its bipd once, so the pick is this map's own.
+            f.Show()
+            f.OpenMapToolStripMenuItem.PerformClick()
             OpenAndFix(f, True)
+            Assert.Single(f.ListBox1.Items)
             Assert.Equal(path & ".map", f.TextBox1.Text)
             Assert.Equal("Done! If you chose not to resign, remember to before you play!", d.Shown.Last())
         End Using
