@@ -39,7 +39,12 @@ Public Class Form2
         With ie '-creting the instance
             .Visible = True 'Opens it so you can see the changes happening
             .Navigate("http://www.fanforum.example")
+            .Dock = DockStyle.Fill
         End With
+        ' Host the browser in its own window; closing that window disposes the browser with it.
+        Dim browserForm As New Form
+        browserForm.Controls.Add(ie)
+        browserForm.Show(Me)
     End Sub
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
@@ -47,7 +52,12 @@ Public Class Form2
         With ie '-creting the instance
             .Visible = True 'Opens it so you can see the changes happening
             .Navigate("http://www.novacrew.example")
+            .Dock = DockStyle.Fill
         End With
+        ' Host the browser in its own window; closing that window disposes the browser with it.
+        Dim browserForm As New Form
+        browserForm.Controls.Add(ie)
+        browserForm.Show(Me)
     End Sub
 
     ''' <summary>
