@@ -282,7 +282,6 @@ Public Class HaloMap
                     Me.tag(i).external = IIf(mapReader.ReadInt32 = 1, True, False)
                     'Get Tag Class
                     mapReader.BaseStream.Position = indexOffset + ((i - 1) * 32)
-                    MsgBox(mapReader.BaseStream.Position)
                     Me.tag(i).tagClass = StrReverse(Chr(mapReader.ReadByte) & Chr(mapReader.ReadByte) & Chr(mapReader.ReadByte) & Chr(mapReader.ReadByte))
                     Me.tag(i).tagClass2 = StrReverse(Chr(mapReader.ReadByte) & Chr(mapReader.ReadByte) & Chr(mapReader.ReadByte) & Chr(mapReader.ReadByte))
                     Me.tag(i).tagClass3 = StrReverse(Chr(mapReader.ReadByte) & Chr(mapReader.ReadByte) & Chr(mapReader.ReadByte) & Chr(mapReader.ReadByte))
@@ -298,14 +297,20 @@ Public Class HaloMap
                         End If
                     End If
                     'Get filepath
-                    mapReader.BaseStream.Position = Me.tag(i).filePathOffset
-                    currentChar = "1"
-                    While currentChar <> Chr(0)
-                        currentChar = mapReader.ReadChar()
-                        If currentChar <> Chr(0) Then
-                            Me.tag(i).filePath = Me.tag(i).filePath + currentChar
-                        End If
-                    End While
+                    Try
+                        mapReader.BaseStream.Position = Me.tag(i).filePathOffset
+                        currentChar = "1"
+                        While currentChar <> Chr(0)
+                            currentChar = mapReader.ReadChar()
+                            If currentChar <> Chr(0) Then
+                                Me.tag(i).filePath = Me.tag(i).filePath + currentChar
+                            End If
+                        End While
+                    Catch
+                        mapStream.Close()
+                        mapReader.Close()
+                        Throw
+                    End Try
                 Next
                 'get metadata size for each tag
                 For j = 1 To tagCount
@@ -322,7 +327,6 @@ Public Class HaloMap
                 Next
 
                 'Get existing tags
-                MsgBox(Me.tag(1).filePathOffset)
                 ' ExistingTags collects each class once and is always one slot longer than the
                 ' classes stored. That last slot gets the four-0xFF sentinel, which IsTag never
                 ' reports as present. It must be ReDim'd before IsTag runs, since IsTag reads its
@@ -678,8 +682,8 @@ Public Class HaloMap
                 'Truncate the file to the decompressed size round up to nearest 2048
                 Dim offset As Integer = CInt(RoundUp(fs.Length / 2048) * 2048)
                 fs.SetLength(offset)
-                mapReader.BaseStream.Position = 8
-                fileWriter.Write(compressedSize)
+                fs.Position = 8
+                fileWriter.Write(CInt(compressedSize))
                 mapStream.Close()
                 mapStream = Nothing
                 fs.Close()
@@ -694,6 +698,10 @@ Public Class HaloMap
                 Rename(strTempFile, map)
                 MsgBox("Done compressing map", MsgBoxStyle.Information, "Compress Map")
             Else
+                mapStream.Close()
+                mapStream = Nothing
+                mapReader.Close()
+                mapReader = Nothing
                 MsgBox("Error while compressing the map", MsgBoxStyle.Information, "Compress Map")
             End If
 
