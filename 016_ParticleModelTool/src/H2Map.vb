@@ -45,7 +45,7 @@ Public Class H2Map
         Sub LoadH2Map()
             ' Opened read-only with FileShare.Read, so other readers can hold the map open at the
             ' same time.
-            Dim inFile As New BinaryReader(New FileStream(MapLocation, FileMode.Open, FileAccess.Read, FileShare.Read))
+            Using inFile As New BinaryReader(New FileStream(MapLocation, FileMode.Open, FileAccess.Read, FileShare.Read))
 
             'Get Map offsets
             inFile.BaseStream.Position = &H10
@@ -114,6 +114,7 @@ Public Class H2Map
             Next
 
             inFile.Close()
+            End Using
             ' Set only after every read has succeeded.
             MapLoaded = True
         End Sub
@@ -259,9 +260,9 @@ Public Class H2Map
             H2DependancyCount = 1
             H2LoneIDCount = 1
             H2ReflexiveCount = 1
-            Dim inFile As New BinaryReader(New FileStream(MapLocation, FileMode.Open, FileAccess.Read, FileShare.Read))
+            Using inFile As New BinaryReader(New FileStream(MapLocation, FileMode.Open, FileAccess.Read, FileShare.Read))
             inFile.BaseStream.Position = metaLocation
-            For x = 0 To metaSize - 4 Step 4
+            For x = 0 To metaSize - 8 Step 4
                 inFile.BaseStream.Position = metaLocation + x
                 Dim tagclass As String = New String(inFile.ReadChars(4))
                 tagclass = StrReverse(tagclass)
@@ -328,6 +329,7 @@ Public Class H2Map
             ReDim Preserve H2LoneID(H2LoneIDCount)
             ReDim Preserve H2Reflexive(H2ReflexiveCount)
             inFile.Close()
+            End Using
             ProgressBar1.Value = 0
         End Sub
 
