@@ -5,6 +5,7 @@ Public Class Form2
         ' ShowDialog blocks here until the settings dialog closes, and a new Form3 opens on each
         ' click.
         settingsForm.ShowDialog()
+        settingsForm.Dispose()
     End Sub
 
 End Class
