@@ -233,12 +233,18 @@ Public Class HaloMap
                     If tag(loop1).external = 0 Then
                         If tag(loop1).tagClass = "sbsp" Then tag(loop1).metaOffset = 0 Else tag(loop1).metaOffset = reader.ReadInt32 - mapMagic
                     End If
+                    Try
                     reader.BaseStream.Position = tag(loop1).filePathOffset
                     Dim reader2 As Char = "1"
                     While reader2 <> Nothing
                         reader2 = reader.ReadChar
                         If reader2 <> Nothing Then tag(loop1).filePath = tag(loop1).filePath & reader2
                     End While
+                    Catch
+                        fs.Close()
+                        reader.Close()
+                        Throw
+                    End Try
                 Next
 
                 For loop1 = 1 To tagCount
@@ -653,6 +659,10 @@ Public Class HaloMap
                 Rename(s2, map)
                 MsgBox("Done compressing map", MsgBoxStyle.Information, "Compress Map")
             Else
+                fs.Close()
+                fs = Nothing
+                reader.Close()
+                reader = Nothing
                 MsgBox("Error while compressing the map", MsgBoxStyle.Information, "Compress Map")
             End If
 
