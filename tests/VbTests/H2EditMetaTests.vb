@@ -6,7 +6,7 @@ Imports System.Xml
 Imports Xunit
 Imports TestMaps
 
-' Needs from frmMain.vb (issue 8): HexToDec reading "0x" hex (blank-space insert) and
+' Needs from frmMain.vb: HexToDec reading "0x" hex (blank-space insert) and
 ' DisplayTagInfo calling LoadHexView (hex view).
 Public Class H2EditMetaTests
     Private m As TestMap
