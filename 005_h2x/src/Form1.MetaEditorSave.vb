@@ -185,7 +185,7 @@ Partial Public Class Form1
             g.Close()
         Next
     End Sub
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pluginbutton.Click
+    Private Sub pluginbutton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pluginbutton.Click
         ' With no tag selected there is no plugin to load.
         If map.SelectedTag = -1 Then
             Exit Sub
@@ -233,7 +233,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Only "mode" and "jmad" tags have a raw view, and other tag types do nothing.
     ''' </summary>
-    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rawdata.Click
+    Private Sub rawdata_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rawdata.Click
         If (my.TagType(map.SelectedTag)) = "mode" Then
             ' A second click hides the model panel again.
             If modelPanel.Visible = True Then

@@ -19,7 +19,7 @@ Partial Public Class Form1
 
 #End Region
 
-    Private Sub Button3_Click_2(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.Click
+    Private Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.Click
 
         If map.SelectedTag = -1 Then Exit Sub
         Dim streemdirectory As String = my.Name(map.SelectedTag)

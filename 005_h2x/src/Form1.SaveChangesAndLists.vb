@@ -80,7 +80,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles swap.Click
+    Private Sub swap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles swap.Click
         Dim select1 As ListView.SelectedIndexCollection
         select1 = New ListView.SelectedIndexCollection(ListView1)
         Dim chart As Object

@@ -136,7 +136,7 @@ Partial Public Class Form1
         Next i
         Return x
     End Function
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dependency.Click
+    Private Sub dependency_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dependency.Click
 
         Dim i, j, l As Object
 
