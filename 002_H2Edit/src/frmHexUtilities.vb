@@ -26,15 +26,15 @@ Public Class frmHexUtilities
         txtHex.Text = str
     End Sub
     Private Sub butHexDec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butHexDec.Click
-        Dim cThing As Boolean
-        cThing = False
+        Dim hexval As Boolean
+        hexval = False
         ' Up to 8 characters are read as hex and shown as decimal. A decimal this button has
         ' shown is converted back to hex.
         If VB.Len(txtHex.Text.Trim(" "c)) < 9 Then
-            cThing = True
+            hexval = True
         End If
-        If shownDec IsNot Nothing AndAlso txtHex.Text = shownDec Then cThing = False
-        If cThing Then
+        If shownDec IsNot Nothing AndAlso txtHex.Text = shownDec Then hexval = False
+        If hexval Then
             txtHex.Text = Val("&H" & txtHex.Text)
             butHexDec.Text = "Hex"
             shownDec = txtHex.Text

@@ -205,7 +205,7 @@ cjdskfs:
                             PluginData.Controls.Type(PluginData.Controls.Count) = "Label"
                             PluginData.Controls.Count = PluginData.Controls.Count + 1
                             Tabs.ControlCount(xx - 1) = Tabs.ControlCount(xx - 1) + 1
-                            GoTo fuk
+                            GoTo cleanup
 
                         End If
 
@@ -263,12 +263,12 @@ jfdksf:
             ' Count is at least 1 here, since a count of 0 always took the nulled-out path above.
             Dim ComboBoxEntries(Reflexives.ReflexiveCount(v) - 1)
 
-ahsdfjsdj:
+nameEntry:
             ' Row breaks and labels are skipped to find the first data field; only a Script or
             ' String there gives each entry a name suffix.
             If PluginData.Type(newbasevalue) = "*" Or PluginData.Type(newbasevalue) = "Label" Then
                 newbasevalue = newbasevalue + 1
-                GoTo ahsdfjsdj
+                GoTo nameEntry
             End If
             ' Other entries stay Nothing, which concatenates as empty, so those items show only
             ' their number.
@@ -295,7 +295,7 @@ ahsdfjsdj:
                     newbasevalue = y
                     oldcount = oldcount + 1
                     If oldcount <> Reflexives.ReflexiveCount(v) Then
-                        GoTo ahsdfjsdj
+                        GoTo nameEntry
                     End If
                 Else
                     SecondaryStream.Seek(Reflexives.MainReflexiveOffset(v) + PluginData.Location(newbasevalue) + (ChunkSize(v) * oldcount), SeekOrigin.Begin)
@@ -305,7 +305,7 @@ ahsdfjsdj:
                     newbasevalue = y
                     oldcount = oldcount + 1
                     If oldcount <> Reflexives.ReflexiveCount(v) Then
-                        GoTo ahsdfjsdj
+                        GoTo nameEntry
                     End If
                 End If
             End If
@@ -320,7 +320,7 @@ ahsdfjsdj:
             End If
             ComboBox1.SelectedIndex = Reflexives.ReflexPosition(v)
             ComboBox1.BackColor = Color.Cornsilk
-            AddHandler ComboBox1.SelectedIndexChanged, AddressOf test
+            AddHandler ComboBox1.SelectedIndexChanged, AddressOf ReflexiveEntryChanged
             TabXXX(xx - 1).Controls.Add(ComboBox1)
             ' Stores the selector's index within its tab, the layout entry it stands for and the
             ' tab, all under one ReflexCount index.
@@ -601,19 +601,19 @@ ahsdfjsdj:
                 ' With no matching tag, the name list is filtered by the first type in the list,
                 ' matching the type combo's index 0.
                 If Not TagIDValue = -1 Then
-                    Dim fuk As Integer
+                    Dim tagNumber As Integer
 
-                    For fuk = 0 To map.FileCount - 1
-                        If my.TagType(TagIDValue) = my.TagType(fuk) Then
-                            combobox1.Items.Add(my.Name(fuk))
+                    For tagNumber = 0 To map.FileCount - 1
+                        If my.TagType(TagIDValue) = my.TagType(tagNumber) Then
+                            combobox1.Items.Add(my.Name(tagNumber))
                         End If
                     Next
 
                 Else
-                    Dim fuk As Integer
-                    For fuk = 0 To map.FileCount - 1
-                        If TagTypeCombo.Items(0) = my.TagType(fuk) Then
-                            combobox1.Items.Add(my.Name(fuk))
+                    Dim tagNumber As Integer
+                    For tagNumber = 0 To map.FileCount - 1
+                        If TagTypeCombo.Items(0) = my.TagType(tagNumber) Then
+                            combobox1.Items.Add(my.Name(tagNumber))
                         End If
                     Next
 
@@ -717,7 +717,7 @@ ahsdfjsdj:
         Loop While y <= count - 1
 ' Every path reaches this cleanup, including an empty block at the end of the layout. It closes
 ' both files and re-enables the panel and tree.
-fuk:
+cleanup:
 
 
         noosdf.Close()

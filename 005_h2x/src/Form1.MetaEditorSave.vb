@@ -17,7 +17,7 @@ Partial Public Class Form1
     ''' Saves the entry chosen in each reflexive box before the plugin panel is rebuilt, so the
     ''' rebuild shows those entries; the tab index is then restored.
     ''' </summary>
-    Private Sub test(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReflexiveEntryChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim cur = pluginpanel.SelectedTab.TabIndex
         Dim k
         Dim pickbox As ComboBox
