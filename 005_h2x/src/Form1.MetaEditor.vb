@@ -10,7 +10,9 @@ Partial Public Class Form1
         ' OpenOrCreate creates a missing layout file empty; the length check below then exits
         ' without building anything.
         Dim MainStream As New FileStream(CStr(path), FileMode.OpenOrCreate)
-        Dim SecondaryStream As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
+        Dim SecondaryStream As FileStream = Nothing
+        Try
+        SecondaryStream = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
 
         If MainStream.Length < 1 Then
             MainStream.Close()
@@ -203,7 +205,7 @@ cjdskfs:
                             PluginData.Controls.Type(PluginData.Controls.Count) = "Label"
                             PluginData.Controls.Count = PluginData.Controls.Count + 1
                             Tabs.ControlCount(xx - 1) = Tabs.ControlCount(xx - 1) + 1
-                            GoTo fuk
+                            GoTo cleanup
 
                         End If
 
@@ -261,12 +263,12 @@ jfdksf:
             ' Count is at least 1 here, since a count of 0 always took the nulled-out path above.
             Dim ComboBoxEntries(Reflexives.ReflexiveCount(v) - 1)
 
-ahsdfjsdj:
+nameEntry:
             ' Row breaks and labels are skipped to find the first data field; only a Script or
             ' String there gives each entry a name suffix.
             If PluginData.Type(newbasevalue) = "*" Or PluginData.Type(newbasevalue) = "Label" Then
                 newbasevalue = newbasevalue + 1
-                GoTo ahsdfjsdj
+                GoTo nameEntry
             End If
             ' Other entries stay Nothing, which concatenates as empty, so those items show only
             ' their number.
@@ -293,7 +295,7 @@ ahsdfjsdj:
                     newbasevalue = y
                     oldcount = oldcount + 1
                     If oldcount <> Reflexives.ReflexiveCount(v) Then
-                        GoTo ahsdfjsdj
+                        GoTo nameEntry
                     End If
                 Else
                     SecondaryStream.Seek(Reflexives.MainReflexiveOffset(v) + PluginData.Location(newbasevalue) + (ChunkSize(v) * oldcount), SeekOrigin.Begin)
@@ -303,7 +305,7 @@ ahsdfjsdj:
                     newbasevalue = y
                     oldcount = oldcount + 1
                     If oldcount <> Reflexives.ReflexiveCount(v) Then
-                        GoTo ahsdfjsdj
+                        GoTo nameEntry
                     End If
                 End If
             End If
@@ -318,7 +320,7 @@ ahsdfjsdj:
             End If
             ComboBox1.SelectedIndex = Reflexives.ReflexPosition(v)
             ComboBox1.BackColor = Color.Cornsilk
-            AddHandler ComboBox1.SelectedIndexChanged, AddressOf test
+            AddHandler ComboBox1.SelectedIndexChanged, AddressOf ReflexiveEntryChanged
             TabXXX(xx - 1).Controls.Add(ComboBox1)
             ' Stores the selector's index within its tab, the layout entry it stands for and the
             ' tab, all under one ReflexCount index.
@@ -599,19 +601,19 @@ ahsdfjsdj:
                 ' With no matching tag, the name list is filtered by the first type in the list,
                 ' matching the type combo's index 0.
                 If Not TagIDValue = -1 Then
-                    Dim fuk As Integer
+                    Dim tagNumber As Integer
 
-                    For fuk = 0 To map.FileCount - 1
-                        If my.TagType(TagIDValue) = my.TagType(fuk) Then
-                            combobox1.Items.Add(my.Name(fuk))
+                    For tagNumber = 0 To map.FileCount - 1
+                        If my.TagType(TagIDValue) = my.TagType(tagNumber) Then
+                            combobox1.Items.Add(my.Name(tagNumber))
                         End If
                     Next
 
                 Else
-                    Dim fuk As Integer
-                    For fuk = 0 To map.FileCount - 1
-                        If TagTypeCombo.Items(0) = my.TagType(fuk) Then
-                            combobox1.Items.Add(my.Name(fuk))
+                    Dim tagNumber As Integer
+                    For tagNumber = 0 To map.FileCount - 1
+                        If TagTypeCombo.Items(0) = my.TagType(tagNumber) Then
+                            combobox1.Items.Add(my.Name(tagNumber))
                         End If
                     Next
 
@@ -674,7 +676,8 @@ ahsdfjsdj:
                     If boogabooga = -1 Then
                         arrblag(l) = "Nulled Out"
                     Else
-                        arrblag(l) = my.Name(FindByID(boogabooga))
+                        Dim tagIndex As Integer = FindByID(boogabooga)
+                        If tagIndex = -1 Then arrblag(l) = "Nulled Out" Else arrblag(l) = my.Name(tagIndex)
                     End If
                     combobox1.Items.Add(arrblag(l))
                 Next
@@ -684,7 +687,7 @@ ahsdfjsdj:
 
                 If indexvalue = -1 Then
                     combobox1.SelectedIndex = blarp
-                Else
+                ElseIf indexvalue >= 0 And indexvalue <= blarp Then
                     combobox1.SelectedIndex = indexvalue
                 End If
 
@@ -714,7 +717,7 @@ ahsdfjsdj:
         Loop While y <= count - 1
 ' Every path reaches this cleanup, including an empty block at the end of the layout. It closes
 ' both files and re-enables the panel and tree.
-fuk:
+cleanup:
 
 
         noosdf.Close()
@@ -723,6 +726,12 @@ fuk:
         SecondaryStream.Close()
         pluginpanel.Enabled = True
         TreeView1.Enabled = True
+        Finally
+            MainStream.Close()
+            If SecondaryStream IsNot Nothing Then SecondaryStream.Close()
+            pluginpanel.Enabled = True
+            TreeView1.Enabled = True
+        End Try
     End Sub
 
     ''' <summary>
