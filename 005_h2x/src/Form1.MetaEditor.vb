@@ -15,8 +15,6 @@ Partial Public Class Form1
         SecondaryStream = New FileStream(OpenFileDialog1.FileName, FileMode.Open)
 
         If MainStream.Length < 1 Then
-            MainStream.Close()
-            SecondaryStream.Close()
             Exit Sub
         End If
 
@@ -716,16 +714,12 @@ nameEntry:
 
         Loop While y <= count - 1
 ' Every path reaches this cleanup, including an empty block at the end of the layout. It closes
-' both files and re-enables the panel and tree.
+' both readers; Finally closes both files and re-enables the panel and tree.
 cleanup:
 
 
         noosdf.Close()
-        MainStream.Close()
         b.Close()
-        SecondaryStream.Close()
-        pluginpanel.Enabled = True
-        TreeView1.Enabled = True
         Finally
             MainStream.Close()
             If SecondaryStream IsNot Nothing Then SecondaryStream.Close()

@@ -40,8 +40,6 @@ Partial Public Class Form1
         ' With no squads the panel is cleared, so no earlier rows stay visible.
         If LocChunk = 0 Then
             ClearScnrPanel()
-            newbinary.Close()
-            stream.Close()
             Exit Sub
         End If
         AIData.AIIndexOffset = newbinary.ReadInt32 - map.SecondaryMagic
