@@ -41,10 +41,7 @@ Public Class Form2
             .Navigate("http://www.fanforum.example")
             .Dock = DockStyle.Fill
         End With
-        ' Host the browser in its own window; closing that window disposes the browser with it.
-        Dim browserForm As New Form
-        browserForm.Controls.Add(ie)
-        browserForm.Show(Me)
+        ShowInWindow(ie)
     End Sub
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
@@ -54,7 +51,11 @@ Public Class Form2
             .Navigate("http://www.novacrew.example")
             .Dock = DockStyle.Fill
         End With
-        ' Host the browser in its own window; closing that window disposes the browser with it.
+        ShowInWindow(ie)
+    End Sub
+
+    ' Hosts the browser in its own window; closing that window disposes the browser with it.
+    Private Sub ShowInWindow(ByVal ie As WebBrowser)
         Dim browserForm As New Form
         browserForm.Controls.Add(ie)
         browserForm.Show(Me)
