@@ -272,6 +272,10 @@ end3:
                     If RawSize(0) = 0 And themodel = 0 And h2x.ModelData.ExternalMap(0) = 0 Then
                         Dim yesnan = MsgBox("Do you want to inject the raw data too?", MsgBoxStyle.YesNo)
                         If yesnan <> vbYes Then GoTo finish
+                        If h2x.ModelData.TotalSize < TotalSize Then
+                            MsgBox("Not Enough Room For Raw Data")
+                            GoTo finish
+                        End If
                         Dim k, sizee As Object
                         k = h2x.ModelData.RawOffset(0)
                         For sizee = 0 To q - 1
@@ -280,8 +284,8 @@ end3:
                             ' first raw offset. After each chunk come em zero bytes. The next
                             ' chunk starts right after the previous chunk, so only the last
                             ' padding remains. Example: old total 10000 and new total 9000 leave
-                            ' 1000 zero bytes after the final chunk. The new total must not exceed
-                            ' h2x.ModelData.TotalSize, or em goes negative.
+                            ' 1000 zero bytes after the final chunk. A new total over
+                            ' h2x.ModelData.TotalSize is refused above.
                             If (RawSize(sizee) = 0 And themodel = 0) Then
                                 Dim s8z As New FileStream(OpenFileDialog2.FileName + "(" + Trim(Str(sizee)) + ").raw", FileMode.Open)
 
@@ -579,6 +583,10 @@ end3:
                 If RawSize(0) = 0 And themodel = 0 And bitm.ExternalMap(0)(0) = 0 And my.TagType(map.SelectedTag) = "bitm" Then
                     Dim yesnan = MsgBox("Do you want to inject the raw data too?", MsgBoxStyle.YesNo)
                     If yesnan <> vbYes Then GoTo finish
+                    If bitm.TotalSize < TotalSize Then
+                        MsgBox("Not Enough Room For Raw Data")
+                        GoTo finish
+                    End If
                     Dim k, sizee As Object
                     k = bitm.RawOffset(0)(0)
                     For sizee = 0 To q - 1
@@ -590,8 +598,8 @@ end3:
                             Dim r8q As New BinaryReader(s8z)
 
                             Dim bs(RawName(sizee) - 1) As Byte
-                            ' Same padding rule as for models: the new total must not exceed
-                            ' bitm.TotalSize.
+                            ' Same padding rule as for models: a new total over bitm.TotalSize
+                            ' is refused above.
                             Dim m = bitm.TotalSize - TotalSize
 
                             Dim gc(m - 1) As Byte

@@ -255,6 +255,7 @@ Public Class H2xTests
         End Using
         Assert.Equal(2, Directory.GetFiles(IO.Path.GetDirectoryName(path), "r.meta(*).raw").Length)
         ' Injected later into the map with its raw data cleared, from a .meta whose raw pointers are cleared.
+        Dim saved = File.ReadAllBytes(meta)
         Dim bytes = File.ReadAllBytes(meta)
         Array.Clear(bytes, pointer, 4) : Array.Clear(bytes, pointer + stride, 4)
         File.WriteAllBytes(meta, bytes)
@@ -264,6 +265,15 @@ Public Class H2xTests
         Using d As New Dialogs(path, meta), f = Opened()
             SelectTag(f, cls, name)
             f.Button2.PerformClick()
+        End Using
+        Assert.Equal(before, File.ReadAllBytes(path))
+        ' Raw larger than the raw it would replace is refused before any of it is written.
+        File.WriteAllBytes(meta, saved)
+        File.WriteAllLines(meta & ".rawd", File.ReadAllLines(meta & ".rawd").Select(Function(l) RegularExpressions.Regex.Replace(l, "^(\w*Size\|)?\d+", "${0}000")))
+        Using d As New Dialogs(path, meta), f = Opened()
+            SelectTag(f, cls, name)
+            f.Button2.PerformClick()
+            Assert.Contains("Not Enough Room For Raw Data", d.Shown)
         End Using
         Assert.Equal(before, File.ReadAllBytes(path))
     End Sub
