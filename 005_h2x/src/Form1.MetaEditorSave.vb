@@ -134,7 +134,9 @@ Partial Public Class Form1
                     Else
                         v = 0
                     End If
-                    Dim f1 = Mid(s, 1, CInt(BitLoc)) & Trim(Str(v)) & Mid(s, BitLoc + 2, 4 - (BitLoc + 1))
+                    ' Bits 4 to 7 sit at 0 to 3 within the second digit.
+                    Dim nib = CInt(BitLoc) Mod 4
+                    Dim f1 = Mid(s, 1, nib) & Trim(Str(v)) & Mid(s, nib + 2, 4 - (nib + 1))
                     Dim xx = BIN_2_HEX(f1)
                     Dim finalhex
                     If BitLoc < 4 Then

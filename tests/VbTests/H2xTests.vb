@@ -356,9 +356,17 @@ Public Class H2xTests
             kind.SelectedItem = "weap"
             tag.SelectedItem = "w1"
             f.Button6.PerformClick()
+            ' Flag bit 5 of byte 43 (0x40) is bit 1 of the byte's second hex digit.
+            Dim flags = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "plugins", "hlmt.txt")
+            File.WriteAllText(flags, "1.Flag-43-20-5")
+            SelectTag(f, "hlmt", "obj\x")
+            File.Delete(flags)
+            CType(f.pluginpanel.TabPages(0).Controls(0), CheckBox).Checked = True
+            f.Button6.PerformClick()
         End Using
         BitConverter.GetBytes(100S).CopyTo(before, bm.Offset + 84)
         BitConverter.GetBytes(m.Tags(1).Id).CopyTo(before, sc.Offset + 412)
+        before(m.Tags(3).Offset + 43) = &H44
         Assert.Equal(before, File.ReadAllBytes(path))
     End Sub
 
