@@ -61,13 +61,14 @@ Partial Public Class Form1
             'RawOffset is value one from the table 5 below.  RawSize is the map size for each.
 
 
+            bitm.SubMapCount(i) = 6
             For ii = 0 To 5
                 ' The six Int32 offsets sit 28 bytes into the entry and the six sizes at 52, so
                 ' submap ii has its offset and its size 24 bytes apart.
                 binread.BaseStream.Seek(offset + ref.TranslationMinusOffset(bitm.PackCount) + 116 * i + 28 + ii * 4, 0)
                 lenoff = binread.ReadInt32
                 ' An offset of -1 ends the submap list, and its index becomes the submap count.
-                ' The table has room for at most 6 submaps.
+                ' The table has room for at most 6 submaps, so with no -1 the count stays 6.
                 If lenoff = -1 Then
                     bitm.SubMapCount(i) = ii
                     Exit For

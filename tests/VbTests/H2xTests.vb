@@ -381,6 +381,15 @@ Public Class H2xTests
             SelectTag(f, "jmad", "anim\x")
             f.rawdata.PerformClick()
             Assert.Equal("48", f.modelrawsize.Text)
+            ' The second texture's six submap slots all in use, with no -1 to end them.
+            Dim first = TestMap.ReadInt32(path, m.Tags(7).Offset + 224)
+            Using w As New BinaryWriter(File.OpenWrite(path))
+                For i = 1 To 5
+                    w.Seek(m.Tags(7).Offset + 224 + i * 4, SeekOrigin.Begin) : w.Write(first)
+                Next
+            End Using
+            SelectTag(f, "bitm", "bitm\x")
+            Assert.Equal("96", f.modelrawsize.Text)
         End Using
     End Sub
 End Class
