@@ -64,7 +64,7 @@ Partial Public Class collViewer
             ' A field of view of Pi/4 is 45 degrees. The aspect ratio of 1.0 matches the 500 by
             ' 500 back buffer.
             device.Transform.Projection = Matrix.PerspectiveFovLH( _
-                CSng((Math.PI / 4)), 1.0F, 0.0F, 100.0F)
+                CSng((Math.PI / 4)), 1.0F, 0.1F, 100.0F)
 
 
             ' Read from the folder the executable was started from.
