@@ -46,6 +46,7 @@ Partial Public Class Form1
             ' the tag.
             If s2.Length > my.Size(map.SelectedTag) Then
                 MsgBox("Too Big")
+                s2.Close()
                 Exit Sub
             End If
 

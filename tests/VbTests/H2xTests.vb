@@ -216,7 +216,7 @@ Public Class H2xTests
         Dim obj = m.Tags(3)
         Dim meta = IO.Path.Combine(IO.Path.GetDirectoryName(path), "x.meta")
         Dim before = File.ReadAllBytes(path)
-        Using d As New Dialogs(path, meta, meta, meta), f = Opened()
+        Using d As New Dialogs(path, meta, meta, meta, meta), f = Opened()
             SelectTag(f, "hlmt", "obj\x")
             f.it.PerformClick()
             f.Button1.PerformClick()
@@ -229,6 +229,11 @@ Public Class H2xTests
             bytes = File.ReadAllBytes(meta)
             Array.Clear(bytes, 4, 4) : Array.Clear(bytes, 12, 4) : Array.Clear(bytes, 20, 8)
             File.WriteAllBytes(meta, bytes)
+            ' Refused over a smaller tag, the .meta can still be injected where it fits.
+            SelectTag(f, "weap", "w1")
+            f.Button2.PerformClick()
+            Assert.Contains("Too Big", d.Shown)
+            SelectTag(f, "hlmt", "obj\x")
             f.Button2.PerformClick()
             Assert.Equal(before, File.ReadAllBytes(path))
             bytes(40) = 9
